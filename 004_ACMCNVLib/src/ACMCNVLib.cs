@@ -40,6 +40,54 @@ namespace ACMCNVLib
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [global::System.Runtime.InteropServices.DispId(18)]
         int GetFormat();
+
+        [global::System.Runtime.InteropServices.DispId(1)]
+        string DestFile { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(2)]
+        int ParenthWnd { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(3)]
+        bool LowPriority { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(4)]
+        string FormatText { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(5)]
+        string SourceFile { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(6)]
+        short nChannels { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(7)]
+        int nSamplesPerSec { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(8)]
+        short snChannels { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(9)]
+        int snSamplesPerSec { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(10)]
+        short swBitsPerSample { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(11)]
+        short swFormatTag { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(12)]
+        short wBitsPerSample { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(13)]
+        short wFormatTag { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(14)]
+        short nBlockAlign { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(15)]
+        int nAvgBytesPerSec { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(16)]
+        short cbsize { get; set; }
     }
 
     [global::System.Runtime.InteropServices.ComImport]
@@ -60,6 +108,58 @@ namespace ACMCNVLib
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [global::System.Runtime.InteropServices.DispId(18)]
         public virtual extern int GetFormat();
+
+        public virtual extern event _DAcmcnvEvents_ConvertSuccessEventHandler ConvertSuccess;
+
+        public virtual extern event _DAcmcnvEvents_ConvertFailureEventHandler ConvertFailure;
+
+        [global::System.Runtime.InteropServices.DispId(1)]
+        public virtual extern string DestFile { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(2)]
+        public virtual extern int ParenthWnd { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(3)]
+        public virtual extern bool LowPriority { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(4)]
+        public virtual extern string FormatText { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(5)]
+        public virtual extern string SourceFile { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(6)]
+        public virtual extern short nChannels { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(7)]
+        public virtual extern int nSamplesPerSec { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(8)]
+        public virtual extern short snChannels { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(9)]
+        public virtual extern int snSamplesPerSec { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(10)]
+        public virtual extern short swBitsPerSample { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(11)]
+        public virtual extern short swFormatTag { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(12)]
+        public virtual extern short wBitsPerSample { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(13)]
+        public virtual extern short wFormatTag { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(14)]
+        public virtual extern short nBlockAlign { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(15)]
+        public virtual extern int nAvgBytesPerSec { get; set; }
+
+        [global::System.Runtime.InteropServices.DispId(16)]
+        public virtual extern short cbsize { get; set; }
     }
 
     [global::System.Runtime.InteropServices.ComVisible(false)]
@@ -114,5 +214,27 @@ namespace ACMCNVLib
             this.m_ConvertSuccessDelegate = null;
             this.m_ConvertFailureDelegate = null;
         }
+    }
+
+    /// <summary>
+    /// The coclass interface: what a caller holds when it creates the control by its class.
+    /// </summary>
+    [global::System.Runtime.InteropServices.ComImport]
+    [global::System.Runtime.InteropServices.Guid("716D8CA4-55FD-11D6-BC22-006008DF7AEC")]
+    [global::System.Runtime.InteropServices.CoClass(typeof(AcmcnvClass))]
+    public interface Acmcnv : _DAcmcnv, _DAcmcnvEvents_Event
+    {
+    }
+
+    /// <summary>
+    /// The events of _DAcmcnvEvents as .NET events, added and removed through the event provider.
+    /// </summary>
+    [global::System.Runtime.InteropServices.ComVisible(false)]
+    [global::System.Runtime.InteropServices.ComEventInterface(typeof(_DAcmcnvEvents), typeof(_DAcmcnvEvents_EventProvider))]
+    public interface _DAcmcnvEvents_Event
+    {
+        event _DAcmcnvEvents_ConvertSuccessEventHandler ConvertSuccess;
+
+        event _DAcmcnvEvents_ConvertFailureEventHandler ConvertFailure;
     }
 }

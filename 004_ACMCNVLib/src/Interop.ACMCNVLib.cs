@@ -20,7 +20,9 @@ namespace ACMCNVLib
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
-        public void add_ConvertSuccess(global::ACMCNVLib._DAcmcnvEvents_ConvertSuccessEventHandler value)
+        public event global::ACMCNVLib._DAcmcnvEvents_ConvertSuccessEventHandler ConvertSuccess
+        {
+        add
         {
             // Serializes every add and remove so Init, the list and the connection point change
             // together.
@@ -41,7 +43,7 @@ namespace ACMCNVLib
             }
         }
 
-        public void remove_ConvertSuccess(global::ACMCNVLib._DAcmcnvEvents_ConvertSuccessEventHandler value)
+        remove
         {
             lock (this)
             {
@@ -74,8 +76,11 @@ namespace ACMCNVLib
                 }
             }
         }
+        }
 
-        public void add_ConvertFailure(global::ACMCNVLib._DAcmcnvEvents_ConvertFailureEventHandler value)
+        public event global::ACMCNVLib._DAcmcnvEvents_ConvertFailureEventHandler ConvertFailure
+        {
+        add
         {
             lock (this)
             {
@@ -92,7 +97,7 @@ namespace ACMCNVLib
             }
         }
 
-        public void remove_ConvertFailure(global::ACMCNVLib._DAcmcnvEvents_ConvertFailureEventHandler value)
+        remove
         {
             lock (this)
             {
@@ -118,6 +123,7 @@ namespace ACMCNVLib
                 }
             }
         }
+        }
 
         /// <summary>
         /// The cast throws InvalidCastException unless container implements
@@ -130,7 +136,7 @@ namespace ACMCNVLib
 
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // Keeps the finalizer from running again after this explicit call.
             System.GC.SuppressFinalize(this);
         }

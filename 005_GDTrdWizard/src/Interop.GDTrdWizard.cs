@@ -63,3 +63,44 @@ namespace GDTrdWizard
             [In, Out, MarshalAs(UnmanagedType.Interface)] ref MSComctlLib.Node objTmpNode);
     }
 }
+
+namespace GDTrdWizard
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// The coclass interface of the route wizard control.
+    /// </summary>
+    [ComImport()]
+    [Guid("FC19A656-5142-47E0-A8C3-A93EB8EE7E89")]
+    [CoClass(typeof(GDTrd4Class))]
+    public interface GDTrd4 : _GDTrd4, __GDTrd4_Event {
+    }
+
+    /// <summary>
+    /// The control's event source; it declares no events of its own.
+    /// </summary>
+    [ComImport()]
+    [Guid("86547C47-5D3D-4797-913E-6734E0E68710")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
+    public interface __GDTrd4 {
+    }
+
+    [ComVisible(false)]
+    [ComEventInterface(typeof(__GDTrd4), typeof(__GDTrd4_EventProvider))]
+    public interface __GDTrd4_Event {
+    }
+}
+
+namespace MSComctlLib
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// A node of the common controls' tree view, handed to the wizard's AddTreeNode.
+    /// </summary>
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    public interface Node {
+    }
+}

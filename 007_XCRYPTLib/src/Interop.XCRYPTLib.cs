@@ -19,6 +19,18 @@ namespace XCRYPTLib
         Xcrypt,
         _DXcryptEvents_Event
     {
+        [DispId(1)]
+        public virtual extern string StreamInput { get; set; }
+
+        [DispId(2)]
+        public virtual extern string StreamOutput { get; set; }
+
+        [DispId(3)]
+        public virtual extern string Key { get; set; }
+
+        [DispId(4)]
+        public virtual extern string Validate { get; set; }
+
         /// <summary>
         ///   <para>Implements COM interface
         ///   _DXcrypt.StreamDecrypt</para>
@@ -111,6 +123,18 @@ namespace XCRYPTLib
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DXcrypt
     {
+        [DispId(1)]
+        string StreamInput { get; set; }
+
+        [DispId(2)]
+        string StreamOutput { get; set; }
+
+        [DispId(3)]
+        string Key { get; set; }
+
+        [DispId(4)]
+        string Validate { get; set; }
+
         /// <summary>
         ///   <para>Implements COM interface
         ///   _DXcrypt.StreamDecrypt</para>
@@ -219,5 +243,32 @@ namespace XCRYPTLib
             // freshly created sink always starts in the unset state.
             m_dwCookie = 0;
         }
+    }
+
+    /// <summary>
+    /// The coclass interface of the XCRYPT control.
+    /// </summary>
+    [ComImport()]
+    [Guid("5698956F-BEC2-43AB-9DA7-1890703C02C4")]
+    [CoClass(typeof(XcryptClass))]
+    public interface Xcrypt : _DXcrypt, _DXcryptEvents_Event
+    {
+    }
+
+    /// <summary>
+    /// The control's event source (the GUID the event provider connects to); it declares no events.
+    /// </summary>
+    [ComImport()]
+    [Guid("23BD3101-4A7E-4907-B556-0E6A20BA8786")]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
+    public interface _DXcryptEvents
+    {
+    }
+
+    [ComVisible(false)]
+    [ComEventInterface(typeof(_DXcryptEvents), typeof(_DXcryptEvents_EventProvider))]
+    public interface _DXcryptEvents_Event
+    {
     }
 }

@@ -31,7 +31,7 @@ namespace XCRYPTLib {
         }
 
         public void Dispose() {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             // Suppressed after cleanup so the finalizer does not repeat it.
             System.GC.SuppressFinalize(this);
         }

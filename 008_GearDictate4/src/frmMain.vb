@@ -118,7 +118,7 @@ Partial Public Class frmMain
     Private silenceFont As Font
     Private slimFont As Font
 
-    Private _appInstance As Velvavan.Gear.CAppInstance
+    Private _appInstance As CAppInstance
     Private alertPlayer As PromptPlayer
     Private WithEvents controlsForm As frmControls
     Private WithEvents volumeForm As frmVolume
@@ -135,21 +135,10 @@ Partial Public Class frmMain
     Dim _currentSPDevID As Integer
     Private _SMDeviceActive As Boolean
 
-    ''' <summary>
-    ''' The delegate takes no arguments, so the pedal state it reacts to has to be read from fields
-    ''' when it runs.
-    ''' </summary>
-    Delegate Sub FootPedalStateChangeDelegate()
     Private FootPedalStateChange As FootPedalStateChangeDelegate
 
 #End Region
 
-    ''' <summary>
-    ''' PostMessage queues the message and returns at once without waiting for it to be handled.
-    ''' Auto picks the ANSI or Unicode entry point by platform. A nonzero result only means the
-    ''' message was queued.
-    ''' </summary>
-    Private Declare Auto Function PostMessage Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     ''' <summary>
     ''' Whether nPosition is read as a command ID or as a zero-based position depends on wFlags. The
     ''' menu does not take ownership of the bitmaps, so their handles must stay valid while the item
