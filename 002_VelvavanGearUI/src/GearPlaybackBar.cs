@@ -242,7 +242,7 @@ namespace Velvavan.Gear.UI
             {
                 // Clamped to 0..100 because a drag can carry the pointer past either edge while
                 // the button is held.
-                double nPercent = _position = Convert.ToDouble(e.X) / Convert.ToDouble(this.Width - 1) * 100;
+                double nPercent = Convert.ToDouble(e.X) / Convert.ToDouble(this.Width - 1) * 100;
                 if (nPercent > 100)
                     nPercent = 100;
                 else if (nPercent < 0)
