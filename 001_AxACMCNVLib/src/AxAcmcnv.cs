@@ -18,9 +18,12 @@ namespace AxACMCNVLib {
     /// <summary>
     /// Stays null until AttachInterfaces succeeds. Every property and method checks it first and
     /// throws InvalidActiveXStateException rather than calling through a null reference, so members
-    /// are usable only once the control has been created.
+    /// are usable only once the control has been created. Without COM (Mono) it holds the converter's
+    /// stand-in from the constructor on.
     /// </summary>
     private ACMCNVLib._DAcmcnv ocx;
+
+    private static readonly bool noCom = Type.GetType("Mono.Runtime") != null;
     
     private AxAcmcnvEventMulticaster eventMulticaster;
     
@@ -28,6 +31,22 @@ namespace AxACMCNVLib {
     
     public AxAcmcnv() : 
         base("716d8ca6-55fd-11d6-bc22-006008df7aec") {
+      if (noCom) {
+        AcmConverterStandIn.AcmConverter standIn = new AcmConverterStandIn.AcmConverter();
+        this.ocx = standIn;
+        this.eventMulticaster = new AxAcmcnvEventMulticaster(this);
+        standIn.ConvertSuccess += this.eventMulticaster.ConvertSuccess;
+        standIn.ConvertFailure += this.eventMulticaster.ConvertFailure;
+      }
+    }
+
+    // Without COM there is no ActiveX window to create or show: the control stays an invisible child.
+    protected override void SetVisibleCore(bool value) {
+      if (!noCom) base.SetVisibleCore(value);
+    }
+
+    protected override void CreateHandle() {
+      if (!noCom) base.CreateHandle();
     }
 
     [DispId(1)]
