@@ -68,26 +68,26 @@ Public Class frmFootPedalTester
 
     Public Sub OnFootPedalStateChange(ByVal iPedal As Integer)
         Select Case iPedal
-            Case FootPedalListener.PedalStates.Middle_Down
+            Case FootPedalListener.PedalStates.CenterDown
                 Me.pbxMiddle.BackColor = Color.Red
-            Case FootPedalListener.PedalStates.Middle_Up
+            Case FootPedalListener.PedalStates.CenterUp
                 Me.pbxMiddle.BackColor = Color.Gray
-            Case FootPedalListener.PedalStates.Left_Down
+            Case FootPedalListener.PedalStates.LeftDown
                 Me.pbxLeft.BackColor = Color.Red
-            Case FootPedalListener.PedalStates.Left_Up
+            Case FootPedalListener.PedalStates.LeftUp
                 Me.pbxLeft.BackColor = Color.Gray
-            Case FootPedalListener.PedalStates.Right_Down
+            Case FootPedalListener.PedalStates.RightDown
                 Me.pbxRight.BackColor = Color.Red
-            Case FootPedalListener.PedalStates.Right_Up
+            Case FootPedalListener.PedalStates.RightUp
                 Me.pbxRight.BackColor = Color.Gray
-            Case FootPedalListener.PedalStates.Special_Down
+            Case FootPedalListener.PedalStates.SpecialDown
                 Me.pbxSpecial.BackColor = Color.Red
                 ' Type 7 lights the same panel but reports the press under its double-button name.
                 ' The reassignment only changes the label text.
-                If PedalType = 7 Then iPedal = FootPedalListener.PedalStates.Special_Double_Down
-            Case FootPedalListener.PedalStates.Special_Up
+                If PedalType = 7 Then iPedal = FootPedalListener.PedalStates.SpecialDoubleDown
+            Case FootPedalListener.PedalStates.SpecialUp
                 Me.pbxSpecial.BackColor = Color.Gray
-                If PedalType = 7 Then iPedal = FootPedalListener.PedalStates.Special_Double_Up
+                If PedalType = 7 Then iPedal = FootPedalListener.PedalStates.SpecialDoubleUp
         End Select
         ' If iPedal is not a PedalStates value, GetName returns Nothing and the label reads "
         ' Event Detected".
@@ -165,49 +165,48 @@ Public Class frmFootPedalTester
         ' If the device lookup fails, prodid stays 0, no branch matches, and the event is dropped.
         On Error Resume Next
         Dim prodid As Integer = _spmikeControl.DeviceInfoFromId(lDeviceID).ProductID
-        ' On this model the two mic buttons are crossed over. Right lights the left panel and left
-        ' lights the right panel.
+        ' On this model backward lights the left panel and forward the right panel.
         If prodid = 2330 Then
             'SM3
             Select Case EventId
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_RIGHT_DOWN '14
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Left_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_RIGHT_UP '15
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Left_Up)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_LEFT_DOWN '12
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Right_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_LEFT_UP  '13
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Right_Up)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_MAIN_BUTTON_PRESSED '4
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Middle_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_MAIN_BUTTON_RELEASED  '5
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Middle_Up)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_SPECIAL_BUTTON_PRESSED  '10
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Special_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_SPECIAL_BUTTON_RELEASED  '11
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Special_Up)
+                Case spmControlDeviceEvent.SPMCDE_BACKWARD_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.LeftDown)
+                Case spmControlDeviceEvent.SPMCDE_BACKWARD_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.LeftUp)
+                Case spmControlDeviceEvent.SPMCDE_FORWARD_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.RightDown)
+                Case spmControlDeviceEvent.SPMCDE_FORWARD_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.RightUp)
+                Case spmControlDeviceEvent.SPMCDE_PAUSE_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.CenterDown)
+                Case spmControlDeviceEvent.SPMCDE_PAUSE_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.CenterUp)
+                Case spmControlDeviceEvent.SPMCDE_F1_BUTTON_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.SpecialDown)
+                Case spmControlDeviceEvent.SPMCDE_F1_BUTTON_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.SpecialUp)
                 ' Dock and mic-active events are received but change nothing here.
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_DOCKED '6
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_UNDOCKED '7
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_MIC_ACTIVE  '8 'only fired once when chording begins?
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_MIC_INACTIVE  '9  'fired once when chord ends?
+                Case spmControlDeviceEvent.SPMCDE_DEVICE_DOCKED
+                Case spmControlDeviceEvent.SPMCDE_DEVICE_UNDOCKED
+                Case spmControlDeviceEvent.SPMCDE_MIC_ACTIVE 'only fired once when chording begins?
+                Case spmControlDeviceEvent.SPMCDE_MIC_INACTIVE 'fired once when chord ends?
 
             End Select
         ElseIf prodid = &H1844 Or prodid = &H184C Then
             'SMP
             Select Case EventId
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_RIGHT_DOWN '14
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Middle_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_RIGHT_UP '15
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Middle_Up)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_LEFT_DOWN '12
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Left_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_MIC_LEFT_UP  '13
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Left_Up)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_MAIN_BUTTON_PRESSED '4
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Right_Down)
-                Case spmControlDeviceEvent.spmControlDeviceEvent_DEVICE_MAIN_BUTTON_RELEASED  '5
-                    OnFootPedalStateChange(FootPedalListener.PedalStates.Right_Up)
+                Case spmControlDeviceEvent.SPMCDE_BACKWARD_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.CenterDown)
+                Case spmControlDeviceEvent.SPMCDE_BACKWARD_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.CenterUp)
+                Case spmControlDeviceEvent.SPMCDE_FORWARD_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.LeftDown)
+                Case spmControlDeviceEvent.SPMCDE_FORWARD_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.LeftUp)
+                Case spmControlDeviceEvent.SPMCDE_PAUSE_DN
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.RightDown)
+                Case spmControlDeviceEvent.SPMCDE_PAUSE_UP
+                    OnFootPedalStateChange(FootPedalListener.PedalStates.RightUp)
                 Case Else
             End Select
         End If

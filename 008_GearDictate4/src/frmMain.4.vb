@@ -555,7 +555,7 @@ Partial Public Class frmMain
 
 #Region " Mapping Classes "
 
-    Private Sub DoHardwareFunction(mapFunction As Integer, isDown As Boolean)
+    Private Sub DoHardwareFunction(mapFunction As Integer, Optional isDown As Boolean = True)
         ' CheckValidAudio gets True for a release and False for a press; when it returns False the
         ' event is dropped. While the audio note window is visible it receives the function
         ' instead.

@@ -353,7 +353,7 @@ Partial Public Class frmMain
         ' disconnect event can arrive while the box is open. The flag stops a second box from
         ' stacking on the first.
         Static IsInSMDisconnectionMessage As Boolean
-        Console.WriteLine(_spmikeControl.DeviceInfo(lDeviceID).ProductID)
+        Console.WriteLine(_spmikeControl.DeviceInfoFromId(lDeviceID).ProductID)
         Dim msg As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(msg)
         ' Function 0 runs on every disconnect, even when the message box is suppressed.

@@ -94,7 +94,7 @@ Public Class frmSpeechMikeTester
                 Try
 
                     If _currentSPDevID > 0 Then
-                        _spmikeControl.DisplayState(_currentSPDevID, SpMikeCtrl.spmDisplayState.spmShowRecording)
+                        _spmikeControl.DisplayState(_currentSPDevID, SpMikeCtrl.spmDisplayState.DS_REC_OVER)
                     End If
 
                 Catch ex As Exception
@@ -129,7 +129,7 @@ Public Class frmSpeechMikeTester
                 Try
 
                     If _currentSPDevID > 0 Then
-                        _spmikeControl.DisplayState(_currentSPDevID, SpMikeCtrl.spmDisplayState.spmShowRecording)
+                        _spmikeControl.DisplayState(_currentSPDevID, SpMikeCtrl.spmDisplayState.DS_REC_OVER)
                     End If
 
                 Catch ex As Exception
@@ -187,7 +187,7 @@ Public Class frmSpeechMikeTester
 
         Static _Going_to_Destroy_DictAp As Boolean
 
-        Console.WriteLine(_spmikeControl.DeviceInfo(lDeviceID).ProductID)
+        Console.WriteLine(_spmikeControl.DeviceInfoFromId(lDeviceID).ProductID)
 
         Dim sValue As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(sValue)
