@@ -10,6 +10,15 @@ Module Configuration
     Const szPathProcess As String = "\InProcess"
     Const szPathTemplates As String = "\Templates\"
 
+    ' frmMain calls these two without the class name.
+    Public Sub ReadConfiguration(ByRef config As SystemConfig)
+        SystemConfig.ReadConfiguration(config)
+    End Sub
+
+    Public Sub SaveDefaultConfiguration()
+        SystemConfig.SaveDefaultConfiguration()
+    End Sub
+
     ''' <summary>
     ''' Returns False only when the application drive has under 150 MB free. If the size cannot be
     ''' read, or on any error, it returns True.

@@ -76,7 +76,7 @@ Public Class frmCreateKey
 						.WriteLine(Dns.GetHostEntry(Dns.GetHostName).AddressList(0).ToString)
 						.WriteLine("2000")
 						' Right returns the whole code when shorter than 10 characters.
-						.WriteLine(Right(Registration.StringCode(GDHelper.GetProgramID), 10))
+						.WriteLine(Strings.Right(Registration.StringCode(GDHelper.GetProgramID), 10))
 						.WriteLine(CCurrent.UserName)
 						.WriteLine(txtAddress.Text)
 						.WriteLine(txtCity.Text)

@@ -26,6 +26,8 @@ Partial Public Class frmMain
                 ' The control is created and activated only once. Later calls reuse it until
                 ' DeActivateSpeechMike sets it back to Nothing.
                 _spmikeControl = New SpMikeCtrl.SpeechMikeControlClass
+                AddHandler _spmikeControl.SPMEventButton, AddressOf _spmikeControl_SPMEventButton
+                AddHandler _spmikeControl.SPMEventDeviceDisconnected, AddressOf _spmikeControl_SPMEventDeviceDisconnected
                 _spmikeControl.Initialize(True)
                 _spmikeControl.Activate()
             End If
