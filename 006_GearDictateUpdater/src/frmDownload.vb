@@ -152,6 +152,7 @@ Public Class frmDownload
 
     Private Sub DisplayTimeLeft(ByVal lBytesReceived As Long, ByVal lTotalBytesToReceive As Long)
 
+        If lBytesReceived = 0 Then Return ' no rate yet to divide by
         Dim doWrittenKB As Double = lBytesReceived / 1024
         Dim doWrittenMB As Double = doWrittenKB / 1024
         Dim doTotalBytesKB As Double = lTotalBytesToReceive / 1024
