@@ -75,6 +75,14 @@ Partial Public Class CCopyFileEx
     End Class
 
 
+    Private Function CopyFile(ByVal source As System.IO.FileInfo, ByVal destination As System.IO.FileInfo, _
+       ByVal options As CopyFileOptions, ByVal callback As CopyFileCallback, ByVal state As Object) As Boolean
+        Dim cancel As Boolean = False
+        Dim progress As CopyProgressRoutine = Nothing
+        If callback IsNot Nothing Then progress = AddressOf New CopyProgressData(source, destination, callback, state).CallbackHandler
+        Return CopyFileEx(source.FullName, destination.FullName, progress, IntPtr.Zero, cancel, CInt(options))
+    End Function
+
     Public Function CopyFile(ByVal source As System.IO.FileInfo, _
        ByVal destination As System.IO.FileInfo, _
        ByVal options As CopyFileOptions, _

@@ -427,7 +427,7 @@ Partial Public Class frmMain
         If IsShouldKill Then Close()
     End Sub
 
-    Private Sub OpenDictation(ByVal bCompleted As Boolean)
+    Private Sub OpenDictation(Optional ByVal bCompleted As Boolean = False)
         Dim sFile As String = ""
         Using open As New frmOpenFile
             If bCompleted Then
