@@ -23,7 +23,7 @@ Friend Class CreateWaveFile
 
     Function CreateWave(ByVal AudioFormat As WaveFormat) As Boolean
         Try
-            Using f As New IO.FileStream(_audioFile, IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            Using f As New IO.FileStream(_audioFile, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.None)
                 Using w As New IO.BinaryWriter(f)
                     f.Seek(0, IO.SeekOrigin.Begin)
                     ' BinaryWriter writes chars as UTF-8 by default, so each ASCII tag letter
@@ -75,7 +75,7 @@ Friend Class CreateWaveFile
                     ' Seeks back only once the whole header is written, so the length is known; a
                     ' new file is 58 bytes here.
                     f.Seek(4, IO.SeekOrigin.Begin)
-                    w.Write(Convert.ToUInt32(f.Length))  'chunkSize
+                    w.Write(Convert.ToUInt32(f.Length - 8))  'chunkSize
                     w.Flush()
                     f.Close()
                     Return True

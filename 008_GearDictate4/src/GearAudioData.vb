@@ -104,9 +104,9 @@ Friend Class GearAudioData
             If chunkList.Count <= 0 Then Return False
 
             Dim targetChunk As ChunkStruct = FindTargetChunk("data")
-            ' Size of the data chunk including its 8-byte header. A data length above
-            ' Integer.MaxValue - 8 throws here, and the write returns False.
-            Dim originalBufferSize As Integer = CType(targetChunk.mLength + 8, Integer)
+            ' Size of the data chunk including its 8-byte header and the pad byte after odd-length
+            ' data. A data length above Integer.MaxValue - 9 throws here, and the write returns False.
+            Dim originalBufferSize As Integer = CType(targetChunk.mLength + 8 + (targetChunk.mLength Mod 2), Integer)
             Dim dataChunkOffset As Long = targetChunk.mOffset - 4
             Dim writeStarted As Boolean = False
             ' By default everything after the data chunk is cut off, and the gear chunks are

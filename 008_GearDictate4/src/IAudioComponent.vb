@@ -6,8 +6,8 @@ Public Interface IAudioComponent
 
     Sub Home()
     Sub ToEnd()
-    Sub Rewind(ByVal value As Integer)
-    Sub FF(ByVal value As Integer)
+    Sub Rewind(Optional ByVal value As Integer = 0)
+    Sub FF(Optional ByVal value As Integer = 0)
 
     Sub Pause()
     Sub Record()

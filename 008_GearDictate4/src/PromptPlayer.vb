@@ -52,15 +52,15 @@ Public Class RecordingFormat
     Public RecordString As String
     Public RecordWave As WaveFormat
     Public Sub New(ByVal iRecord As Short, ByVal sRecord As String)
-        ' The label must have at least four space-separated fields: field 0 is the channel
-        ' count and field 3 the bit depth. Otherwise the conversions throw.
+        ' The label must have at least four space-separated fields: field 0 is the sample
+        ' rate and field 3 the bit depth. Otherwise the conversions throw.
         Dim Arr As String() = sRecord.Split(" "c)
-        Dim Channels As Integer = CInt(Arr(0))
+        Dim SampleRate As Integer = CInt(Arr(0))
         Dim BitsPerSample As Short = CShort(Arr(3))
 
         RecordEnum = iRecord
         RecordString = "PCM, " & sRecord
-        RecordWave = New WaveFormat(Channels, BitsPerSample)
+        RecordWave = New WaveFormat(SampleRate, BitsPerSample)
     End Sub
 
     Public Overrides Function ToString() As String
