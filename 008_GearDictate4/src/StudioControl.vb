@@ -622,7 +622,7 @@ Public Class StudioControl
                 End If
             End SyncLock
             If CData IsNot Nothing AndAlso Length > 0 Then
-                For i As Integer = 0 To CData.NoteCount - 1
+                For i As Integer = 0 To CData.Count - 1
                     Dim x As Integer = ToX(CData(i))
                     g.FillPolygon(Brushes.Yellow, New Point() {New Point(x - 4, 0), New Point(x + 4, 0), New Point(x, 6)})
                     g.DrawLine(Pens.Yellow, x, 0, x, h)
@@ -642,7 +642,7 @@ Public Class StudioControl
         End If
         If e.Button <> MouseButtons.Left OrElse Length = 0 Then Return
         If CData IsNot Nothing AndAlso Not _slimMode Then
-            For i As Integer = 0 To CData.NoteCount - 1
+            For i As Integer = 0 To CData.Count - 1
                 Dim x As Integer = ToX(CData(i))
                 If Math.Abs(e.X - x) <= 3 Then
                     RaiseEvent SetTextNoteDisplay(i, x, e.Y > ClientSize.Height \ 2)
