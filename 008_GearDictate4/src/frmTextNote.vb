@@ -28,6 +28,13 @@ Public Class frmTextNote
     End Property
 
     Private Sub frmTextNote_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Mono does not hold the form to its MinimumSize when the caller sizes it: grow it here,
+        ' keeping the arrow's corner where the caller put it.
+        Dim dx As Integer = Math.Max(0, MinimumSize.Width - Width)
+        Dim dy As Integer = Math.Max(0, MinimumSize.Height - Height)
+        If _arrowPosition = enumArrowPosition.UpperRight Or _arrowPosition = enumArrowPosition.LowerRight Then Left -= dx
+        If _arrowPosition = enumArrowPosition.LowerLeft Or _arrowPosition = enumArrowPosition.LowerRight Then Top -= dy
+        Size = New Size(Width + dx, Height + dy)
         TopMost = CConfig.bTopMost
     End Sub
 
