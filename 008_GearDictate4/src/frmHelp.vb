@@ -76,7 +76,7 @@ Public Class frmHelp
         ' this string test checks if there is a change before changing the size to prevent unnecessary refresh 
         If _FontSize <> strFontSize Then
             ' Each Tag holds a CSS font-size keyword, applied to the page body.
-            WebBrowser1.Document.Body.Style = "FONT-SIZE: " & strFontSize
+            If WebBrowser1.Document IsNot Nothing Then WebBrowser1.Document.Body.Style = "FONT-SIZE: " & strFontSize
             _FontSize = strFontSize
         End If
     End Sub
