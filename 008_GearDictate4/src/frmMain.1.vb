@@ -37,13 +37,22 @@ Partial Public Class frmMain
 
         ' The designer leaves the form transparent (Opacity 0); Load shows it when start-up is done.
         KeyPreview = True
-        AddHandler Load, AddressOf frmMain_Load
+        AddHandler Load, AddressOf frmMain_LoadOnce
         AddHandler FormClosing, AddressOf frmMain_FormClosing
         AddHandler ResizeEnd, AddressOf frmMain_ResizeEnd
         ' The form's background is the gradient; Panel1 is transparent over it.
         AddHandler Paint, AddressOf gradientPaint
         AddHandler KeyDown, AddressOf frmMain_KeyDown
         AddHandler MouseWheel, AddressOf frmMain_MouseWheel
+    End Sub
+
+    ''' <summary>
+    ''' Mono raises Load again when the window is re-created (ShowInTaskbar during start): the start
+    ''' runs once.
+    ''' </summary>
+    Private Sub frmMain_LoadOnce(ByVal sender As Object, ByVal e As EventArgs)
+        RemoveHandler Load, AddressOf frmMain_LoadOnce
+        frmMain_Load(sender, e)
     End Sub
 
 End Class
