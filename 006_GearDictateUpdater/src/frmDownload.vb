@@ -80,7 +80,7 @@ Public Class frmDownload
     Private Sub btnInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInstall.Click
 
         If bDownloaded Then
-            Process.Start(sUploadFile)
+            StartFile(sUploadFile)
             Close()
         Else
             chkClose.Enabled = False
@@ -93,7 +93,7 @@ Public Class frmDownload
     Private Sub btnSaveToFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveToFolder.Click
 
         If bDownloaded Then
-            Process.Start(Path.GetDirectoryName(sUploadFile))
+            StartFile(Path.GetDirectoryName(sUploadFile))
         Else
             Me.SaveFileDialog1.FileName = _DownloadFile
             If Me.SaveFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK AndAlso SaveFileDialog1.FileName.Length > 0 Then
@@ -134,7 +134,7 @@ Public Class frmDownload
                         System.Media.SystemSounds.Asterisk.Play()
                     End If
                 Else
-                    Process.Start(sUploadFile)
+                    StartFile(sUploadFile)
                     Close()
                 End If
             End If
@@ -230,6 +230,14 @@ Public Class frmDownload
             'Don't care about errors.
         End Try
 
+    End Sub
+
+    Private Sub StartFile(ByVal sFile As String)
+        Try ' the shell may not open the installer or the folder
+            Process.Start(sFile)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Private Sub StartDownloading()
