@@ -646,7 +646,7 @@ Partial Public Class frmMain
                             End If
 
                         Case 7 'Dictation note
-                            If Not frmPick.Visible And Not frmTransfer.Visible Then
+                            If Not Application.OpenForms.OfType(Of frmPick).Any And Not frmTransfer.Visible Then
                                 ' The playback is paused before the note opens only when not in
                                 ' record mode.
                                 If Not StudioControl1.Mode = StudioControl.enumAudioMode.Record Then

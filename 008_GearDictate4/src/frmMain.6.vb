@@ -600,7 +600,7 @@ Partial Public Class frmMain
         IsDialogDisplay = True
         If Not NotifyIncomplete() Then
             ' Logout is abandoned when a dictation is open and the status dialog returns None.
-            If StudioControl1.InProcess AndAlso DetermineStatus() = frmStatus.DictationDisposition.None Then Exit Sub
+            If StudioControl1.InProcess AndAlso DetermineStatus() = frmStatus.DictationDisposition.None Then IsDialogDisplay = False : Exit Sub
             SaveLocation()
             StudioControl1.ResetControl()  'Stop Wave file and Close the current dictation
 
@@ -632,6 +632,8 @@ Partial Public Class frmMain
                 IsShouldKill = True
                 Me.Close()
             End If
+        Else
+            IsDialogDisplay = False
         End If
     End Sub
 
@@ -840,7 +842,7 @@ Partial Public Class frmMain
 
                                 ' Moving removes the file from the archive folder.
                                 System.IO.File.Move(ifile, strMove)             ' fault tolerance to resend the file copy coming from complete folder
-                                If CConfig.bAudit Then ApplicationTrace.ToLog("ResendDictation: Audio " + ifile + " was resent to Route:" + GDHelper.Routes(Boundry - 1))
+                                If CConfig.bAudit Then ApplicationTrace.ToLog("ResendDictation: Audio " + ifile + " was resent to Route:" + If(Boundry > 0, GDHelper.Routes(Boundry - 1), ""))
                             End If
 
                         Else

@@ -471,6 +471,7 @@ Partial Public Class frmMain
         End If
         If bCompleted Then
             With Acmcnv1
+                .SourceFile = sOpenFileName
                 .nChannels = .snChannels
                 .nSamplesPerSec = .snSamplesPerSec
                 .wBitsPerSample = .swBitsPerSample

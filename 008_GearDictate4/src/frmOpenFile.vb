@@ -48,10 +48,10 @@ Public Class frmOpenFile
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         'This only allows the button to dialog.ok when an actual file (not a directory) is selected
         If Me.TreeView1.SelectedNode IsNot Nothing Then
-            ' ImageIndex 1 marks file nodes, since folders only use 0 or 2. A file node's Name
-            ' holds its full path.
+            ' ImageIndex 1 marks file nodes, since folders only use 0 or 2. The path is rebuilt
+            ' from the tree with "\" separators, as the program writes them (Mono lists with "/").
             If Me.TreeView1.SelectedNode.ImageIndex = 1 Then _
-                _SelectedFile = Me.TreeView1.SelectedNode.Name : Me.DialogResult = Windows.Forms.DialogResult.OK : Exit Sub
+                _SelectedFile = _RootDirectory.TrimEnd(Path.DirectorySeparatorChar) & "\" & Me.TreeView1.SelectedNode.FullPath : Me.DialogResult = Windows.Forms.DialogResult.OK : Exit Sub
         End If
 
         MessageBox.Show("Please select a file or click the Cancel button to cancel this operation.", "No File Selected", MessageBoxButtons.OK)
