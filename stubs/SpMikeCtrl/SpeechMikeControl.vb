@@ -4,7 +4,8 @@
 ' as its ProductID). Every line appended later is one button event by its spmControlDeviceEvent
 ' name, raised as SPMEventButton on the thread that activated the control (the COM control's
 ' events arrive on the UI thread too). Removing the file raises SPMEventDeviceDisconnected; the
-' device is shown again when the file comes back. DisplayState keeps the LED state set.
+' device is shown again when the file comes back. DisplayState keeps the LED state set and
+' prints it to the standard output, where the device would light it.
 Namespace SpMikeCtrl
 
     Public Enum spmControlDeviceEvent
@@ -132,6 +133,7 @@ Namespace SpMikeCtrl
 
         Public Sub DisplayState(ByVal id As Integer, ByVal state As spmDisplayState)
             _displayStates(DeviceInfoFromId(id).InstanceID) = state
+            Console.WriteLine("SpeechMike LED: " & state.ToString())
         End Sub
 
         ''' <summary>The LED state last set for the device (DS_STOP before any).</summary>
