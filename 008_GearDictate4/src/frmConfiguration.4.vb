@@ -24,6 +24,8 @@ Partial Public Class frmConfiguration
         SpeechMikeFill()
 
         FootPedalFill()
+        ' Mono gives every text box a built-in menu, which would be shown instead of TextFieldMenuStrip.
+        txtFileNaming.ContextMenu = Nothing
 
         ' Set before populating so that handlers such as chkRotateColors_CheckedChanged do not
         ' reset the loaded colours while the controls are filled.
@@ -72,7 +74,7 @@ Partial Public Class frmConfiguration
                     ' Folders outside AppPath are accepted as-is. Only subfolders of AppPath are
                     ' checked against the reserved names.
                     If .SelectedPath.StartsWith(AppPath, StringComparison.CurrentCultureIgnoreCase) Then
-                        Dim newDir As String = .SelectedPath.Substring(AppPath.Length)
+                        Dim newDir As String = .SelectedPath.Substring(AppPath.Length).Replace(IO.Path.DirectorySeparatorChar, "\"c)
                         Select Case newDir.ToLower
                             ' The range "\inprocess" To "\inprocest" matches "\inprocess" and any
                             ' remainder that starts with it, such as "\inprocess\sub", because

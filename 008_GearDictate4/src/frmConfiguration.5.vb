@@ -224,17 +224,17 @@ Partial Public Class frmConfiguration
                 "Template List", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
-        If Path.GetDirectoryName(szNewName) <> ".wav" Then
+        If Path.GetExtension(szNewName) <> ".wav" Then
             szNewName = Path.ChangeExtension(szNewName, ".wav")
         End If
 
-        If TemplateList.Items.ContainsKey(szNewName) = True Then
+        Dim szTempPath As String
+        szTempPath = TemplateList.Items.Item(e.Item).Name
+        szTempPath = Path.Combine(Path.GetDirectoryName(szTempPath), szNewName)
+        If TemplateList.Items.ContainsKey(szTempPath) = True Then
             MessageBox.Show("Sorry, a template already exists with the name '" & szNewName & "'.  Please try a new name.", "Template List", MessageBoxButtons.OK, MessageBoxIcon.Information)
             e.CancelEdit = True
         Else
-            Dim szTempPath As String
-            szTempPath = TemplateList.Items.Item(e.Item).Name
-            szTempPath = Path.Combine(Path.GetDirectoryName(szTempPath), szNewName)
             ' The file is renamed on disk before the item's Name is updated, because the old Name
             ' is the source path. Name is then set so it keeps holding the current full path.
             File.Move(TemplateList.Items.Item(e.Item).Name, szTempPath)

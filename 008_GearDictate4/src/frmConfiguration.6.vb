@@ -11,7 +11,7 @@ Partial Public Class frmConfiguration
         ' The name uses a two-digit day. The transfer log below uses "d", with no leading zero, so
         ' the two patterns differ for days below 10. In both cases a missing file does nothing.
         Dim sFile As String = String.Format("{0}\Logs\{1}.txt", AppPath, Format(Now, "MMMddyyyy"))
-        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", sFile)
+        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", """" & sFile & """")
     End Sub
 
     Private Sub btnCurrentLog_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles btnFileTransferLog.HelpRequested, btnPreviousLog.HelpRequested, btnCurrentLog.HelpRequested, lblLogButtons.HelpRequested
@@ -34,7 +34,7 @@ Partial Public Class frmConfiguration
 
     Private Sub btnFileTransferLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileTransferLog.Click
         Dim sFile As String = String.Format("{0}\Logs\TRD{1}.txt", AppPath, Format(Now, "MMMdyyyy"))
-        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", sFile)
+        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", """" & sFile & """")
     End Sub
 
     Private Sub btnPreviousLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreviousLog.Click
@@ -196,9 +196,7 @@ Partial Public Class frmConfiguration
             chkForceTopMost.Checked = .bTopMost
             pbxUpperColor.BackColor = ClonedColorScheme.CurrentColorScheme(.bRotateColor).UpperColor
             pbxLowerColor.BackColor = ClonedColorScheme.CurrentColorScheme(.bRotateColor).LowerColor
-            ' This box always starts unchecked. The colours shown are chosen by the stored
-            ' bRotateColor flag.
-            chkRotateColors.Checked = False
+            chkRotateColors.Checked = .bRotateColor
             For i As Integer = 0 To ClonedUser.Count - 1
                 cmbUserName.Items.Add(ClonedUser(i).UserName)
                 ' UserGuid and UserIndex are only set when a user matches CCurrent. Otherwise they
@@ -395,13 +393,13 @@ Partial Public Class frmConfiguration
 
             .bConvert = chkConvert.Checked
             With .ConvertFormat
-                .wFormatTag = Acmcnv1.wFormatTag
-                .wBitsPerSample = Acmcnv1.wBitsPerSample
-                .nSamplesPerSec = Acmcnv1.nSamplesPerSec
-                .nChannels = Acmcnv1.nChannels
-                .cbSize = Acmcnv1.cbsize
-                .nAvgBytesPerSec = Acmcnv1.nAvgBytesPerSec
-                .nBlockAlign = Acmcnv1.nBlockAlign
+                .wFormatTag = ClonedConvertFormat.wFormatTag
+                .wBitsPerSample = ClonedConvertFormat.wBitsPerSample
+                .nSamplesPerSec = ClonedConvertFormat.nSamplesPerSec
+                .nChannels = ClonedConvertFormat.nChannels
+                .cbSize = ClonedConvertFormat.cbSize
+                .nAvgBytesPerSec = ClonedConvertFormat.nAvgBytesPerSec
+                .nBlockAlign = ClonedConvertFormat.nBlockAlign
             End With
 
             .bAutoUpdate = chkCheckForUpdates.Checked

@@ -1292,7 +1292,6 @@ Partial Class frmConfiguration
         Me.nudMaxDictationSize.Name = "nudMaxDictationSize"
         Me.nudMaxDictationSize.Size = New System.Drawing.Size(65, 21)
         Me.nudMaxDictationSize.TabIndex = 4
-        Me.nudMaxDictationSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblMinSeconds
         '
@@ -1321,7 +1320,6 @@ Partial Class frmConfiguration
         Me.nudMinDictationSize.Name = "nudMinDictationSize"
         Me.nudMinDictationSize.Size = New System.Drawing.Size(65, 21)
         Me.nudMinDictationSize.TabIndex = 1
-        Me.nudMinDictationSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'grbRewindFF
         '
@@ -1353,7 +1351,6 @@ Partial Class frmConfiguration
         Me.nudRewindFFInc.Name = "nudRewindFFInc"
         Me.nudRewindFFInc.Size = New System.Drawing.Size(46, 21)
         Me.nudRewindFFInc.TabIndex = 2
-        Me.nudRewindFFInc.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudRewindFFInc.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'panelRewindFF
@@ -1554,7 +1551,6 @@ Partial Class frmConfiguration
         Me.nudSilentLength.Name = "nudSilentLength"
         Me.nudSilentLength.Size = New System.Drawing.Size(65, 21)
         Me.nudSilentLength.TabIndex = 3
-        Me.nudSilentLength.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSilentLength.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'UserOptionsTab
@@ -2319,7 +2315,6 @@ Partial Class frmConfiguration
         Me.SerialPortUpDown.Name = "SerialPortUpDown"
         Me.SerialPortUpDown.Size = New System.Drawing.Size(44, 21)
         Me.SerialPortUpDown.TabIndex = 7
-        Me.SerialPortUpDown.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.SerialPortUpDown.Value = New Decimal(New Integer() {1, 0, 0, 0})
         Me.SerialPortUpDown.Visible = False
         '
@@ -2561,7 +2556,6 @@ Partial Class frmConfiguration
         Me.nudAutoLogOut.Name = "nudAutoLogOut"
         Me.nudAutoLogOut.Size = New System.Drawing.Size(55, 21)
         Me.nudAutoLogOut.TabIndex = 3
-        Me.nudAutoLogOut.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblAutoLogOut
         '

@@ -179,7 +179,6 @@ Partial Class frmControls
         Me.nudSilentLength.Name = "nudSilentLength"
         Me.nudSilentLength.Size = New System.Drawing.Size(76, 21)
         Me.nudSilentLength.TabIndex = 3
-        Me.nudSilentLength.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSilentLength.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'btnSave

@@ -142,7 +142,7 @@ Partial Class frmResetPassword
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.AutoSize = True
-        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowOnly
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(470, 118)
         Me.Controls.Add(Me.panelVerify)

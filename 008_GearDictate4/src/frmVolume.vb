@@ -41,7 +41,7 @@ Public Class frmVolume
         TopMost = CConfig.bTopMost
     End Sub
 
-    Private Sub frmVolume_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel, VolumeBar.MouseWheel
+    Private Sub frmVolume_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         If e.Delta = 0 Then Exit Sub
         Volume = CShort(_volume + 5 * Math.Sign(e.Delta))
         RaiseEvent VolumeChanged()
