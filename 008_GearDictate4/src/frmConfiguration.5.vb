@@ -477,6 +477,8 @@ Partial Public Class frmConfiguration
                     .Cells(0).Value = nIndex1 + 1
                     rowNext.Cells(0).Value = nIndex1
                     ClonedUser(UserIndex).DemographicSetup.Sort()
+                    ' Mono keeps the old cell selected as well, though MultiSelect is off.
+                    DemographicsDataView.ClearSelection()
                     rowNext.Cells(cell.ColumnIndex).Selected = True
                     DemographicsDataView.Refresh()
                 End With
@@ -499,6 +501,7 @@ Partial Public Class frmConfiguration
                     .Cells(0).Value = nIndex1 - 1
                     rowPrevious.Cells(0).Value = nIndex1
                     ClonedUser(UserIndex).DemographicSetup.Sort()
+                    DemographicsDataView.ClearSelection()
                     rowPrevious.Cells(cell.ColumnIndex).Selected = True
                     DemographicsDataView.Refresh()
                 End With
