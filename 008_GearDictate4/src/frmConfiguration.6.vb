@@ -11,7 +11,7 @@ Partial Public Class frmConfiguration
         ' The name uses a two-digit day. The transfer log below uses "d", with no leading zero, so
         ' the two patterns differ for days below 10. In both cases a missing file does nothing.
         Dim sFile As String = String.Format("{0}\Logs\{1}.txt", AppPath, Format(Now, "MMMddyyyy"))
-        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", """" & sFile & """")
+        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", sFile)
     End Sub
 
     Private Sub btnCurrentLog_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles btnFileTransferLog.HelpRequested, btnPreviousLog.HelpRequested, btnCurrentLog.HelpRequested, lblLogButtons.HelpRequested
@@ -34,7 +34,7 @@ Partial Public Class frmConfiguration
 
     Private Sub btnFileTransferLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileTransferLog.Click
         Dim sFile As String = String.Format("{0}\Logs\TRD{1}.txt", AppPath, Format(Now, "MMMdyyyy"))
-        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", """" & sFile & """")
+        If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", sFile)
     End Sub
 
     Private Sub btnPreviousLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreviousLog.Click
