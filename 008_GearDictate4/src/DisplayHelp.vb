@@ -13,7 +13,12 @@ Friend Module DisplayHelp
     Private PicturePath As String = ""
 
     Public Sub OpenHelp()
-        If IsHelpValid() Then Process.Start(HelpPath)
+        ' A manual that no program can open is logged, as ApplicationTrace.ViewTodaysLogs does.
+        Try
+            If IsHelpValid() Then Process.Start(HelpPath)
+        Catch ex As Exception
+            ApplicationTrace.ToLog(ex.ToString)
+        End Try
     End Sub
 
     ''' <summary>

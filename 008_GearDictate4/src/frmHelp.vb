@@ -40,7 +40,11 @@ Public Class frmHelp
     End Sub
 
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
-        System.Diagnostics.Process.Start(_HelpFile)
+        Try
+            System.Diagnostics.Process.Start(_HelpFile)
+        Catch ex As Exception
+            ApplicationTrace.ToLog(ex.ToString)
+        End Try
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click

@@ -280,7 +280,8 @@ Partial Public Class frmMain
             ToLog("errorQueryUnload: " + ex.Message)
             If Not IsShouldKill Then MessageBox.Show(ex.Message, "Error Closing GearDictate", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-            _appInstance.Dispose()
+            ' A cancelled close keeps the single-instance lock.
+            If Not e.Cancel Then _appInstance.Dispose()
         End Try
     End Sub
     Private Sub frmMain_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -560,7 +560,11 @@ Partial Public Class frmMain
 
     Private Sub mnuFeature_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFeature.Click
 
-        Process.Start("http://www.dictation-vendor.example/features/feature.htm")
+        Try
+            Process.Start("http://www.dictation-vendor.example/features/feature.htm")
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
 
     End Sub
 
@@ -589,7 +593,11 @@ Partial Public Class frmMain
 
     Private Sub mnuKnowledgeBase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuKnowledgeBase.Click
 
-        Process.Start("http://www.dictation-vendor.example/support/knowledge-base/")
+        Try
+            Process.Start("http://www.dictation-vendor.example/support/knowledge-base/")
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
 
     End Sub
 
@@ -600,7 +608,10 @@ Partial Public Class frmMain
         IsDialogDisplay = True
         If Not NotifyIncomplete() Then
             ' Logout is abandoned when a dictation is open and the status dialog returns None.
-            If StudioControl1.InProcess AndAlso DetermineStatus() = frmStatus.DictationDisposition.None Then Exit Sub
+            If StudioControl1.InProcess AndAlso DetermineStatus() = frmStatus.DictationDisposition.None Then
+                IsDialogDisplay = False
+                Exit Sub
+            End If
             SaveLocation()
             StudioControl1.ResetControl()  'Stop Wave file and Close the current dictation
 
@@ -632,6 +643,8 @@ Partial Public Class frmMain
                 IsShouldKill = True
                 Me.Close()
             End If
+        Else
+            IsDialogDisplay = False
         End If
     End Sub
 
@@ -640,9 +653,14 @@ Partial Public Class frmMain
         ' exist.
         Dim temp As String = String.Format("{0}\Logs\{1}.txt", AppPath, Format(Now, "MMMddyyyy"))
 
-        If File.Exists(temp) Then
-            Process.Start("notepad.exe", temp)
-        End If
+        ' A viewer that cannot be started is logged, as ApplicationTrace.ViewTodaysLogs does.
+        Try
+            If File.Exists(temp) Then
+                Process.Start("notepad.exe", temp)
+            End If
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
 
     End Sub
 
@@ -698,7 +716,10 @@ Partial Public Class frmMain
                     End If
                 End Using
             Loop While bPasswdEntry
-            If Not bConfig Then Exit Sub
+            If Not bConfig Then
+                IsDialogDisplay = False
+                Exit Sub
+            End If
         End If
 
 

@@ -647,7 +647,8 @@ Partial Public Class frmMain
                 End Using
             End Using
 
-            If strReturn > Application.ProductVersion Then retVal = True
+            ' Compared as versions, so 4.10 is newer than 4.9.
+            If New Version(strReturn.Trim) > My.Application.Info.Version Then retVal = True
 
         Catch ex As Exception
             ApplicationTrace.ToLog("CheckForUpdate: " & ex.Message)
