@@ -48,11 +48,12 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Mono raises Load again when the window is re-created (ShowInTaskbar during start): the start
-    ''' runs once.
+    ''' runs once, just after Load, since a window Mono re-creates within Load stays on screen as an
+    ''' empty copy.
     ''' </summary>
     Private Sub frmMain_LoadOnce(ByVal sender As Object, ByVal e As EventArgs)
         RemoveHandler Load, AddressOf frmMain_LoadOnce
-        frmMain_Load(sender, e)
+        BeginInvoke(New EventHandler(AddressOf frmMain_Load), sender, e)
     End Sub
 
 End Class

@@ -323,7 +323,21 @@ Partial Public Class frmMain
         ' help mode are left alone.
         If Me.Cursor <> Cursors.Help AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
             titleStrip.Capture = False
+            dragPoint = MousePosition
             Me.DefWndProc(Message.Create(Me.Handle, WM_NCLBUTTONDOWN, New IntPtr(HTCAPTION), IntPtr.Zero))
+        End If
+    End Sub
+
+    Private dragPoint As Point
+
+    ''' <summary>
+    ''' Mono does not drag the window on the message above, so the form follows the mouse while the
+    ''' left button stays down. Under Windows the drag has ended, button up, before any such move.
+    ''' </summary>
+    Private Sub dragForm(sender As Object, e As MouseEventArgs) Handles titleStrip.MouseMove, lblCaption.MouseMove
+        If Me.Cursor <> Cursors.Help AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
+            Location = New Point(Left + MousePosition.X - dragPoint.X, Top + MousePosition.Y - dragPoint.Y)
+            dragPoint = MousePosition
         End If
     End Sub
 
