@@ -280,7 +280,8 @@ Partial Public Class frmMain
             ToLog("errorQueryUnload: " + ex.Message)
             If Not IsShouldKill Then MessageBox.Show(ex.Message, "Error Closing GearDictate", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-            _appInstance.Dispose()
+            ' A cancelled close keeps the single-instance lock.
+            If Not e.Cancel Then _appInstance.Dispose()
         End Try
     End Sub
     Private Sub frmMain_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -322,7 +323,21 @@ Partial Public Class frmMain
         ' help mode are left alone.
         If Me.Cursor <> Cursors.Help AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
             titleStrip.Capture = False
+            dragPoint = MousePosition
             Me.DefWndProc(Message.Create(Me.Handle, WM_NCLBUTTONDOWN, New IntPtr(HTCAPTION), IntPtr.Zero))
+        End If
+    End Sub
+
+    Private dragPoint As Point
+
+    ''' <summary>
+    ''' Mono does not drag the window on the message above, so the form follows the mouse while the
+    ''' left button stays down. Under Windows the drag has ended, button up, before any such move.
+    ''' </summary>
+    Private Sub dragForm(sender As Object, e As MouseEventArgs) Handles titleStrip.MouseMove, lblCaption.MouseMove
+        If Me.Cursor <> Cursors.Help AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
+            Location = New Point(Left + MousePosition.X - dragPoint.X, Top + MousePosition.Y - dragPoint.Y)
+            dragPoint = MousePosition
         End If
     End Sub
 

@@ -560,7 +560,11 @@ Partial Public Class frmMain
 
     Private Sub mnuFeature_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFeature.Click
 
-        Process.Start("http://www.dictation-vendor.example/features/feature.htm")
+        Try
+            Process.Start("http://www.dictation-vendor.example/features/feature.htm")
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
 
     End Sub
 
@@ -589,7 +593,11 @@ Partial Public Class frmMain
 
     Private Sub mnuKnowledgeBase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuKnowledgeBase.Click
 
-        Process.Start("http://www.dictation-vendor.example/support/knowledge-base/")
+        Try
+            Process.Start("http://www.dictation-vendor.example/support/knowledge-base/")
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
 
     End Sub
 
@@ -642,9 +650,14 @@ Partial Public Class frmMain
         ' exist.
         Dim temp As String = String.Format("{0}\Logs\{1}.txt", AppPath, Format(Now, "MMMddyyyy"))
 
-        If File.Exists(temp) Then
-            Process.Start("notepad.exe", temp)
-        End If
+        ' A viewer that cannot be started is logged, as ApplicationTrace.ViewTodaysLogs does.
+        Try
+            If File.Exists(temp) Then
+                Process.Start("notepad.exe", temp)
+            End If
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
 
     End Sub
 
@@ -700,7 +713,10 @@ Partial Public Class frmMain
                     End If
                 End Using
             Loop While bPasswdEntry
-            If Not bConfig Then Exit Sub
+            If Not bConfig Then
+                IsDialogDisplay = False
+                Exit Sub
+            End If
         End If
 
 

@@ -12,10 +12,11 @@ Public Class UpdaterTests
     Private Shared Function Install(ByVal f As frmDownload, ByVal messages As List(Of String)) As String
         f.Show()
         Dim version As String = Ctl(f, "lblVersion").Text
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
                                    For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If o IsNot f Then messages.Add(o.Text) : o.Close()
+                                       If o IsNot f AndAlso Not before.Contains(o) Then messages.Add(o.Text) : o.Close()
                                    Next
                                End Sub
             t.Start()
