@@ -134,7 +134,6 @@ Partial Class frmAudioNote
         'cmdSave
         '
         Me.cmdSave.BackColor = System.Drawing.SystemColors.Control
-        Me.cmdSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmdSave.ForeColor = System.Drawing.SystemColors.ControlText
         Me.cmdSave.Location = New System.Drawing.Point(260, 43)
         Me.cmdSave.Name = "cmdSave"
@@ -146,7 +145,6 @@ Partial Class frmAudioNote
         'cmdCancel
         '
         Me.cmdCancel.BackColor = System.Drawing.SystemColors.Control
-        Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdCancel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.cmdCancel.Location = New System.Drawing.Point(260, 91)
         Me.cmdCancel.Name = "cmdCancel"

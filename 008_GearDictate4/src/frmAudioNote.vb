@@ -561,9 +561,9 @@ Public Class frmAudioNote
     End Sub
 
     Private Function NoteFileInProcess() As Boolean
-        ' Both sides are lower-cased, so the folder match ignores case.
-        Return NoteFile.ToLower.StartsWith( _
-        LCase(AppPath + "\InProcess\"))
+        ' Both sides are lower-cased, so the folder match ignores case; "/" (Mono's separator) reads as "\".
+        Return NoteFile.Replace("/"c, "\"c).ToLower.StartsWith( _
+        LCase((AppPath + "\InProcess\").Replace("/"c, "\"c)))
     End Function
 
     Private Sub SetPanelImage(ByVal pbxControl As PictureBox, _

@@ -41,24 +41,6 @@ Public Class frmDemographics
     End Sub
     Private Sub frmDemographics_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        'Load Current Demographics
-        Dim CData As DictationData = Definitions.CData
-        txtAccount.Text = CData.DefAccount
-        txtDepartment.Text = CData.DefDept
-        txtReportID.Text = CData.DefSubject
-        txtLocation.Text = CData.DefLocation
-        txtWorkType.Text = CData.DefWorkType
-        txtUD0.Text = CData.Defuser0
-        txtUD1.Text = CData.Defuser1
-        txtUD2.Text = CData.Defuser2
-        txtUD3.Text = CData.Defuser3
-        txtUD4.Text = CData.Defuser4
-        lblUserID.Text = CData.UserID
-        lblUserName.Text = CData.UserName
-
-        'release reference
-        CData = Nothing
-
         'Setup Demographics References
         Dim CC As DemographicConfig
         For Each CC In Definitions.CCurrent.DemographicSetup
@@ -190,6 +172,30 @@ Public Class frmDemographics
                     txtUD4.Enabled = _IsInProcess
             End Select
         Next
+
+        ' Under Mono text boxes and lists take the form's white ForeColor; in .NET they keep WindowText.
+        For Each ctl As Control In GroupBox1.Controls
+            If TypeOf ctl Is MaskedTextBox Then ctl.ForeColor = SystemColors.WindowText
+        Next
+        lstPickList.ForeColor = SystemColors.WindowText
+
+        'Load Current Demographics (after the masks: under Mono setting Mask clears the text)
+        Dim CData As DictationData = Definitions.CData
+        txtAccount.Text = CData.DefAccount
+        txtDepartment.Text = CData.DefDept
+        txtReportID.Text = CData.DefSubject
+        txtLocation.Text = CData.DefLocation
+        txtWorkType.Text = CData.DefWorkType
+        txtUD0.Text = CData.Defuser0
+        txtUD1.Text = CData.Defuser1
+        txtUD2.Text = CData.Defuser2
+        txtUD3.Text = CData.Defuser3
+        txtUD4.Text = CData.Defuser4
+        lblUserID.Text = CData.UserID
+        lblUserName.Text = CData.UserName
+
+        'release reference
+        CData = Nothing
 
         'Set Location and Size
         Me.Top = CInt(frmMain.Top + (0.5 * frmMain.Height))

@@ -75,12 +75,12 @@ Public Class frmPickList
             Exit Sub
         End If
         sText = txtCode.Text.Trim
-        If txtName.Text.Trim.Length > 0 Then sText &= " ~ " & txtName.Text.Trim
+        sText &= " ~ " & txtName.Text.Trim
         'check to make sure pick list items are unique.
         For Each PickListItem As DemographicConfig.PickListItem In lstPickList.Items
-            ' Compares the trimmed code, joined to the trimmed name by " ~ " when a name is given,
-            ' with each item's text.
-            If sText = PickListItem.ToString Then
+            ' Compares the trimmed code and name, joined by " ~ " as ToString joins them, with
+            ' each item's trimmed code and name.
+            If sText = PickListItem.PickListCode.Trim & " ~ " & PickListItem.PickListName.Trim Then
                 MessageBox.Show("Sorry! Duplicate entries are not permitted in the list", _
                "Pick List Edit", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 txtCode.Text = ""
