@@ -448,7 +448,7 @@ Public Class StudioControl
     Public Sub Record() Implements IAudioComponent.Record
         If Not _inProcess OrElse _mode = enumAudioMode.Record OrElse _mode = enumAudioMode.Merge Then Return
         StopPlayback()
-        If Length >= MaxDictationSize AndAlso MaxEnforced() Then
+        If _dataBytes >= GetBytePosByTime(MaxDictationSize) AndAlso MaxEnforced() Then
             RaiseEvent SetMaximumDisplay()
             RaiseEvent SetPauseDisplay()
             Return

@@ -1,0 +1,468 @@
+Imports System.Reflection
+Imports System.Threading
+Imports GearDictate4
+
+''' <summary>R1, R2, N4, N1, N2, N3: recording, playing, notes and demographics as the main window drives them.</summary>
+Public Class RecordTests
+
+    ' Dictations here are 11025 Hz 16-bit mono, the program's default: 22050 bytes a second.
+    Private Shared Function Tone(ByVal ms As Integer) As Byte()
+        Dim data((ms * 22050 \ 1000 \ 2) * 2 - 1) As Byte
+        For i As Integer = 0 To data.Length \ 2 - 1
+            Dim v As Short = CShort(Math.Sin(i * 0.25 + 0.1) * 20000)
+            data(2 * i) = CByte(v And &HFF) : data(2 * i + 1) = CByte((v >> 8) And &HFF)
+        Next
+        Return data
+    End Function
+
+    Private Shared Function WriteWave(ByVal file As String, ByVal data As Byte()) As String
+        IO.File.WriteAllBytes(file, ConverterTests.WaveBytes(11025, 16, 1, data))
+        Return file
+    End Function
+
+    ''' <summary>The data chunk of a wave file.</summary>
+    Private Shared Function DataOf(ByVal file As String) As Byte()
+        Dim b As Byte() = IO.File.ReadAllBytes(file)
+        Dim p As Integer = 12
+        While Text.Encoding.ASCII.GetString(b, p, 4) <> "data"
+            p += 8 + BitConverter.ToInt32(b, p + 4)
+        End While
+        Return b.Skip(p + 8).Take(BitConverter.ToInt32(b, p + 4)).ToArray()
+    End Function
+
+    ''' <summary>A StudioControl with a dictation open, as frmMain sets it up: a new one, or one holding audio.
+    ''' The microphone gives the tone of micMs, then silence.</summary>
+    Private Shared Function NewStudio(ByVal micMs As Integer, Optional ByVal audio As Byte() = Nothing) As StudioControl
+        Dim app As String = StartTests.NewAppPath()
+        Environment.SetEnvironmentVariable("GD_STUB_MIC", If(micMs > 0, WriteWave(Path.Combine(app, "mic.wav"), Tone(micMs)), Nothing))
+        CCurrent = New UserConfig(True)
+        CData = New DictationData()
+        CurrentFile = Path.Combine(app, "dictation.wav")
+        Dim studio As New StudioControl With {.Size = New Drawing.Size(500, 60)}
+        studio.InitializeControl()
+        If audio Is Nothing Then
+            Assert.True(studio.NewDictation())
+        Else
+            Assert.True(studio.OpenDictation(WriteWave(CurrentFile, audio)))
+        End If
+        Return studio
+    End Function
+
+    Private Shared Sub Wait(ByVal ms As Integer)
+        Dim until As Date = Now.AddMilliseconds(ms)
+        While Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    Private Shared Sub RecordFor(ByVal studio As StudioControl, ByVal ms As Integer)
+        studio.Record()
+        Wait(ms)
+        studio.Pause()
+    End Sub
+
+    Private Shared Sub Click(ByVal studio As StudioControl, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(studio, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length).Invoke(target, args)
+    End Function
+
+    ''' <summary>The main window's default instance; its constructor calls user32, whose stand-in
+    ''' (stubs/native) is built beside the program.</summary>
+    Private Shared Function MainForm() As frmMain
+        Dim here As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+        Dim native As String = Path.Combine(here, "libuser32.so")
+        If Not IO.File.Exists(native) Then IO.File.Copy(Path.Combine(here, "..", "GearDictate4", "libuser32.so"), native)
+        Return GearDictate4.My.MyProject.Forms.frmMain
+    End Function
+
+    ''' <summary>Runs act while a timer answers each message box (recording its caption) and hands
+    ''' each other modal dialog once to drive.</summary>
+    Private Shared Function WithDialogs(ByVal answer As DialogResult, ByVal drive As Action(Of Form), ByVal act As Action) As List(Of String)
+        Dim captions As New List(Of String), driven As New HashSet(Of Form)
+        Using t As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                       If Not f.Visible Then Continue For
+                                       If f.GetType().Name = "MessageBoxForm" Then
+                                           captions.Add(f.Text) : f.DialogResult = answer
+                                       ElseIf drive IsNot Nothing AndAlso f.Modal AndAlso driven.Add(f) Then
+                                           drive(f)
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+        End Using
+        Return captions
+    End Function
+
+    <Fact>
+    Public Sub R1_RecordPauseResumeAndSilenceDetection()
+        Using studio As StudioControl = NewStudio(600)
+            Dim started As Integer, silent As New List(Of Boolean)
+            AddHandler studio.SetRecordStarted, Sub() started += 1
+            AddHandler studio.SilenceDetected, Sub(s) silent.Add(s)
+            ' 300 ms of the tone, a pause (the rest of the tone is not kept), 200 ms of silence
+            studio.Record()
+            Wait(300)
+            Assert.True(studio.RecordPause())
+            Wait(400)
+            Assert.True(studio.RecordResume())
+            Wait(200)
+            studio.Pause()
+            Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
+            Dim kept As Byte() = DataOf(CurrentFile)
+            Assert.InRange(kept.Length, 400 * 22, 650 * 22)
+            Assert.Equal(Tone(250), kept.Take(Tone(250).Length))
+            Assert.True(kept.Skip(Tone(400).Length).All(Function(b) b = 0))
+            Assert.Equal(studio.Length, studio.Position)
+
+            ' voice-activated: after 200 ms of silence nothing more is written
+            studio.ChangeSilenceDetection(True, 3277, 200)
+            RecordFor(studio, 700)
+            Assert.Equal({True}, silent)
+            Assert.InRange(DataOf(CurrentFile).Length - kept.Length, 100 * 22, 300 * 22)
+            Assert.Equal(2, started)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub R1_MaximumLengthStopsTheRecording()
+        Using studio As StudioControl = NewStudio(0)
+            CCurrent.MaxDictationSize = 300
+            CCurrent.EnforceMaxSize = True
+            Dim shown As Integer
+            AddHandler studio.SetMaximumDisplay, Sub() shown += 1
+            studio.Record()
+            Wait(700)
+            Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
+            Assert.Equal((300 * 22050 \ 1000 \ 2) * 2, DataOf(CurrentFile).Length)
+            studio.Record()
+            Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
+            Assert.Equal(2, shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub R1_InsertOverwriteAndAppendRules()
+        Dim base As Byte() = Tone(1000)
+        Using studio As StudioControl = NewStudio(0, base)
+            ' insert at 500 ms: the recording goes in, all of the rest is kept after it
+            studio.SeekTo(500)
+            studio.RecordModeToggle()
+            RecordFor(studio, 200)
+            Dim at As Integer = 11024, now As Byte() = DataOf(CurrentFile)
+            Dim added As Integer = now.Length - base.Length
+            Assert.InRange(added, 100 * 22, 400 * 22)
+            Assert.Equal(base.Take(at), now.Take(at))
+            Assert.True(now.Skip(at).Take(added).All(Function(b) b = 0))
+            Assert.Equal(base.Skip(at), now.Skip(at + added))
+            Assert.Equal((at + added) * 1000 \ 22050, studio.Position)
+
+            ' overwrite at 100 ms: that span is replaced, the length stays
+            studio.RecordModeToggle()
+            Assert.Equal(IAudioComponent.recordTargetMode.RecordOverwrite, studio.CurrentRecordMode)
+            studio.SeekTo(100)
+            Dim before As Byte() = now
+            RecordFor(studio, 200)
+            now = DataOf(CurrentFile)
+            Assert.Equal(before.Length, now.Length)
+            Dim from As Integer = 2204, span As Integer = ((studio.Position - 100) * 22050 \ 1000 \ 2) * 2
+            Assert.InRange(span, 100 * 22, 400 * 22)
+            Assert.Equal(before.Take(from), now.Take(from))
+            Assert.True(now.Skip(from).Take(span - 44).All(Function(b) b = 0))
+            Assert.Equal(before.Skip(from + span + 44), now.Skip(from + span + 44))
+
+            ' append from the start: it goes at the end
+            studio.AppendModeToggle()
+            studio.SeekTo(0)
+            before = now
+            RecordFor(studio, 200)
+            now = DataOf(CurrentFile)
+            Assert.True(now.Length > before.Length)
+            Assert.Equal(before, now.Take(before.Length))
+            Assert.Equal(studio.Length, studio.Position)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub R2_PlayPauseSeekModesHomeEndAndClick()
+        Using studio As StudioControl = NewStudio(0, Tone(5000))
+            Dim shown As New List(Of String)
+            AddHandler studio.SetPlayDisplay, Sub() shown.Add("Play")
+            AddHandler studio.SetPauseDisplay, Sub() shown.Add("Pause")
+            AddHandler studio.SetHomeDisplay, Sub() shown.Add("Home")
+            AddHandler studio.SetEndDisplay, Sub() shown.Add("End")
+            studio.Play()
+            Wait(300)
+            Assert.Equal(StudioControl.enumAudioMode.Play, studio.Mode)
+            Assert.InRange(studio.Position, 200, 600)
+            studio.Pause()
+            Dim stopped As Integer = studio.Position
+            Wait(150)
+            Assert.Equal(stopped, studio.Position)
+
+            ' single: one step of AudioSeekInt seconds per press
+            CCurrent.AudioCueType = UserConfig.enumCueType.SingleRewind
+            CCurrent.AudioSeekInt = 1
+            studio.FF()
+            Assert.Equal(stopped + 1000, studio.Position)
+            studio.Rewind()
+            Assert.Equal(stopped, studio.Position)
+
+            ' continuous: a step now and one each 500 ms until Pause; proportional steps grow
+            CCurrent.AudioCueType = UserConfig.enumCueType.ContinuousRewind
+            studio.Home()
+            studio.FF()
+            Wait(650)
+            studio.Pause()
+            Assert.Equal(2000, studio.Position)
+            CCurrent.AudioCueType = UserConfig.enumCueType.ProportionalRewind
+            studio.Home()
+            studio.FF()
+            Wait(650)
+            studio.Pause()
+            Assert.Equal(2500, studio.Position)
+
+            studio.ToEnd()
+            Assert.Equal(5000, studio.Position)
+            studio.Home()
+            Assert.Equal(0, studio.Position)
+            Click(studio, 250, 30)
+            Assert.InRange(studio.Position, 2490, 2520)
+            Assert.Equal({"Play", "Pause"}, shown.Take(2))
+            Assert.Equal({"End", "Home"}, shown.Skip(shown.Count - 2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub N4_PriorityDeleteMarkAndRecordMode()
+        Using studio As StudioControl = NewStudio(0, Tone(1000))
+            Dim priorities As New List(Of Boolean), modes As New List(Of IAudioComponent.recordTargetMode)
+            AddHandler studio.SetPriorityDisplay, Sub(p) priorities.Add(p)
+            AddHandler studio.SetRecordModeDisplay, Sub(m) modes.Add(m)
+            studio.TogglePriority()
+            Assert.True(CData.bPriority)
+            studio.TogglePriority()
+            Assert.Equal({True, False}, priorities)
+
+            studio.RecordModeToggle()
+            studio.AppendModeToggle()
+            studio.AppendModeToggle()
+            studio.AppendModeToggle()
+            studio.RecordModeToggle()
+            Assert.Equal({"RecordInsert", "RecordAppend", "RecordInsert", "RecordAppend", "RecordInsert"}, modes.Select(Function(m) m.ToString()))
+
+            ' two marks, then Yes deletes the audio between them
+            studio.SeekTo(200)
+            studio.SetDeleteMark()
+            studio.SeekTo(700)
+            Dim asked As List(Of String) = WithDialogs(DialogResult.Yes, Nothing, Sub() studio.SetDeleteMark())
+            Assert.Equal({"Delete Marks"}, asked)
+            Dim base As Byte() = Tone(1000)
+            Assert.Equal(base.Take(4410).Concat(base.Skip(15434)), DataOf(CurrentFile))
+            Assert.Equal(200, studio.Position)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub N1_TextNoteAtThePositionWithItsMarkerKeptOnSave()
+        Dim main As frmMain = MainForm()
+        Using studio As StudioControl = NewStudio(0, Tone(3000))
+            studio.Dispose()
+        End Using
+        Dim sc As StudioControl = main.StudioControl1
+        Assert.True(sc.OpenDictation(CurrentFile))
+        sc.SeekTo(2000)
+        ' Insert Text: the note dialog, typed and OK'd, stores the note at the position
+        WithDialogs(DialogResult.OK, Sub(f)
+                                         DirectCast(f, frmTextNote).txtNote.Text = "Check the labs"
+                                         DirectCast(f, frmTextNote).btnOK.PerformClick()
+                                     End Sub, Sub() Invoke(main, "ShowTextNote", sc.CurrentWavePosition, -1, False))
+        Assert.Equal(1, CData.Count)
+        Assert.Equal(2000, CData(0))
+
+        ' a click on its marker opens it with its text
+        Dim opened As String = Nothing, x As Integer = CInt(2000L * (sc.ClientSize.Width - 1) \ 3000)
+        sc.SeekTo(0)
+        WithDialogs(DialogResult.Cancel, Sub(f)
+                                             opened = DirectCast(f, frmTextNote).txtNote.Text
+                                             DirectCast(f, frmTextNote).btnCancel.PerformClick()
+                                         End Sub, Sub() Click(sc, x, 5))
+        Assert.Equal("Check the labs", opened)
+
+        ' saved with the dictation and back when it is opened again
+        sc.SafeCloseAudio()
+        Assert.True(CData.WriteToFile(CurrentFile, False))
+        Dim read As New DictationData()
+        Assert.True(read.ReadFromFile(CurrentFile))
+        Assert.Equal(2000, read(0))
+        Assert.Equal("Check the labs", read.NoteText(0))
+        Assert.True(sc.OpenDictation(CurrentFile))
+        Assert.Equal(3000, sc.Length)
+        sc.SafeCloseAudio()
+    End Sub
+
+    <Fact>
+    Public Sub N2_AudioNoteRecordedByTheHardwareKeysSavedAndCancelled()
+        Dim main As frmMain = MainForm()
+        Dim app As String = StartTests.NewAppPath()
+        Environment.SetEnvironmentVariable("GD_STUB_MIC", WriteWave(Path.Combine(app, "mic.wav"), Tone(600)))
+        CCurrent = New UserConfig(True) With {.UserName = "ann"}
+        CData = New DictationData()
+        Directory.CreateDirectory(Path.Combine(app, "InProcess", "ann"))
+        ' as a dictation opened from the folder list, with Mono's separators
+        CurrentFile = Path.Combine(app, "InProcess", "ann", "d.wav")
+        Assert.True(main.StudioControl1.NewDictation())
+        Dim nte As String = Path.ChangeExtension(CurrentFile, ".nte")
+        Dim key = Sub(f As Integer) Invoke(main, "DoHardwareFunction", f, True)
+        Dim recorded, played As Integer
+
+        ' Record Dictation Note: the keys record, stop, go to the start, play and save
+        Dim asked As List(Of String) = WithDialogs(DialogResult.No, Sub(f)
+                                                                        Dim note As frmAudioNote = DirectCast(f, frmAudioNote)
+                                                                        key(2)
+                                                                        Wait(400)
+                                                                        key(0)
+                                                                        recorded = note.MM.Length
+                                                                        key(11)
+                                                                        key(1)
+                                                                        Wait(200)
+                                                                        played = note.MM.Position
+                                                                        key(14)
+                                                                    End Sub, Sub() Invoke(main, "RecordAudioNote"))
+        Assert.Empty(asked)
+        Assert.InRange(recorded, 300, 500)
+        Assert.InRange(played, 100, 400)
+        Dim saved As Byte() = DataOf(nte)
+        Assert.InRange(saved.Length, recorded * 22050 \ 1000 - 50, recorded * 22050 \ 1000 + 50)
+        Assert.Equal(Tone(250), saved.Take(Tone(250).Length))
+
+        ' opened again it holds the note; Cancel deletes it
+        Dim again As Integer
+        asked = WithDialogs(DialogResult.No, Sub(f)
+                                                 again = DirectCast(f, frmAudioNote).MM.Length
+                                                 DirectCast(f, frmAudioNote).cmdCancel.PerformClick()
+                                             End Sub, Sub() Invoke(main, "RecordAudioNote"))
+        Assert.Empty(asked)
+        Assert.Equal(saved.Length * 1000 \ 22050, again)
+        Assert.False(IO.File.Exists(nte))
+        main.StudioControl1.SafeCloseAudio()
+    End Sub
+
+    ''' <summary>The user's demographics: Report ID required, Work Type forced to its pick list, Account numeric only.</summary>
+    Private Shared Sub SetDemographics()
+        CCurrent = New UserConfig(True) With {.UserName = "ann"}
+        Dim setup As List(Of DemographicConfig) = CCurrent.DemographicSetup
+        setup.Single(Function(d) d.ID = "SUB").Enabled = True
+        setup.Single(Function(d) d.ID = "SUB").Required = True
+        setup.Single(Function(d) d.ID = "SUB").PromptPath = WriteWave(Path.Combine(AppPath, "prompt.wav"), Tone(100))
+        With setup.Single(Function(d) d.ID = "WK")
+            .Enabled = True
+            .ForceToPickList = True
+            .PickList.Add(New DemographicConfig.PickListItem("10", "Letter"))
+            .PickList.Add(New DemographicConfig.PickListItem("20", "Memo"))
+        End With
+        setup.Single(Function(d) d.ID = "ACC").Enabled = True
+        setup.Single(Function(d) d.ID = "ACC").NumericOnly = True
+    End Sub
+
+    <Fact>
+    Public Sub N3_DemographicsEnteredAndEditedNameTheDictationAndAreKept()
+        Dim main As frmMain = MainForm()
+        Dim app As String = StartTests.NewAppPath()
+        SetDemographics()
+        CConfig.szFileMapping = "<User Name>-<Report ID>-<WorkType>"
+        Invoke(main, "ResetCurrentDictation")
+        Assert.True(CData.EntryRequired)
+
+        ' frmInput prompts each enabled field: a barcode gives the report ID, the list the work type
+        WithDialogs(DialogResult.OK, Sub(f)
+                                         Dim input As frmInput = DirectCast(f, frmInput)
+                                         input.SendCharBuffer("4711")
+                                         input.itemList.SelectedIndex = 1
+                                         input.SendCharBuffer("35")
+                                     End Sub, Sub() Invoke(main, "ProcessDemographics", False))
+        Assert.Equal({"4711", "20", "35"}, {CData.DefSubject, CData.DefWorkType, CData.DefAccount})
+        Invoke(main, "GetCurrentFileName")
+        Assert.StartsWith("ann-4711-20", Path.GetFileName(CurrentFile.Replace("\"c, "/"c)))
+
+        ' kept in the dictation's data
+        Directory.CreateDirectory(Path.Combine(app, "InProcess", "ann"))
+        Assert.True(main.StudioControl1.NewDictation())
+        RecordFor(main.StudioControl1, 150)
+
+        ' Edit Demographics shows them; OK renames the dictation by the mask
+        Dim shown As String = Nothing
+        WithDialogs(DialogResult.OK, Sub(f)
+                                         Dim demo As frmDemographics = DirectCast(f, frmDemographics)
+                                         shown = demo.txtReportID.Text
+                                         demo.txtReportID.Text = "99"
+                                         demo.cmdOK.PerformClick()
+                                     End Sub, Sub() Invoke(main, "btnDemo_Click", main.mnuDemo, EventArgs.Empty))
+        Assert.Equal("4711", shown)
+        Dim named As String = Path.GetFileName(main.StudioControl1.SafeCloseAudio().Replace("\"c, "/"c))
+        Assert.StartsWith("ann-99-20", named)
+        Assert.Equal({named}, Directory.GetFiles(Path.Combine(app, "InProcess", "ann")).Select(Function(p) Path.GetFileName(p)))
+        Assert.True(CData.WriteToFile(CurrentFile, False))
+        Dim read As New DictationData()
+        Assert.True(read.ReadFromFile(CurrentFile))
+        Assert.Equal({"99", "20", "35"}, {read.DefSubject, read.DefWorkType, read.DefAccount})
+    End Sub
+
+    <Fact>
+    Public Sub N3_InputRefusesEmptyRequiredOffListAndLettersInNumericFields()
+        MainForm()
+        StartTests.NewAppPath()
+        SetDemographics()
+        CData = New DictationData With {.DefSubject = "-1", .DefWorkType = "-1", .DefAccount = "-1"}
+        Using input As New frmInput()
+            input.Show()
+            Dim press = Function(c As Char) As Boolean
+                            Dim e As New KeyPressEventArgs(c)
+                            Invoke(input, "valueInput_KeyPress", input.valueInput, e)
+                            Return e.Handled
+                        End Function
+            Dim asked As List(Of String) = WithDialogs(DialogResult.OK, Nothing,
+                Sub()
+                    input.valueInput.Text = "000"
+                    input.Done.PerformClick()           ' required: all zeros is empty
+                    Assert.Equal("-1", CData.DefSubject)
+                    Assert.False(press("a"c))           ' letters go into a field that is not numeric only
+                    input.valueInput.Text = "R7"
+                    input.Done.PerformClick()
+                    input.valueInput.Text = "30"
+                    input.Done.PerformClick()           ' forced pick list: 30 is not on it
+                    Assert.Equal("-1", CData.DefWorkType)
+                    input.valueInput.Text = "10"
+                    input.Done.PerformClick()
+                    Assert.True(press("a"c))            ' numeric only
+                    Assert.False(press("5"c))
+                End Sub)
+            Assert.Equal({"Mandatory Demographic", "Invalid Demographic"}, asked)
+            Assert.Equal({"R7", "10"}, {CData.DefSubject, CData.DefWorkType})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub N3_PickListRefusesADuplicateEntry()
+        StartTests.NewAppPath()
+        Using pick As New frmPickList()
+            pick.Show()
+            Dim asked As List(Of String) = WithDialogs(DialogResult.OK, Nothing,
+                Sub()
+                    For Each entry As String In {"30", "30 ", "40", "30"}
+                        pick.txtCode.Text = entry
+                        pick.btnPush.PerformClick()
+                    Next
+                End Sub)
+            Assert.Equal({"Pick List Edit", "Pick List Edit"}, asked)
+            Assert.Equal({"30", "40"}, pick.DemoPickList.Select(Function(p) p.PickListCode))
+        End Using
+    End Sub
+
+End Class
