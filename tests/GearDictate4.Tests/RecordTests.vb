@@ -80,17 +80,20 @@ Public Class RecordTests
     End Function
 
     ''' <summary>Runs act while a timer answers each message box (recording its caption) and hands
-    ''' each other modal dialog once to drive.</summary>
+    ''' each other modal dialog once to drive; one still open 3 s later is cancelled.</summary>
     Private Shared Function WithDialogs(ByVal answer As DialogResult, ByVal drive As Action(Of Form), ByVal act As Action) As List(Of String)
-        Dim captions As New List(Of String), driven As New HashSet(Of Form)
+        Dim captions As New List(Of String), driven As New Dictionary(Of Form, Date)
         Using t As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                        If Not f.Visible Then Continue For
                                        If f.GetType().Name = "MessageBoxForm" Then
                                            captions.Add(f.Text) : f.DialogResult = answer
-                                       ElseIf drive IsNot Nothing AndAlso f.Modal AndAlso driven.Add(f) Then
+                                       ElseIf drive IsNot Nothing AndAlso f.Modal AndAlso Not driven.ContainsKey(f) Then
+                                           driven(f) = Now
                                            drive(f)
+                                       ElseIf driven.ContainsKey(f) AndAlso Now > driven(f).AddSeconds(3) Then
+                                           captions.Add("left open: " & f.Name) : f.DialogResult = DialogResult.Cancel
                                        End If
                                    Next
                                End Sub
