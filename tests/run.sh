@@ -7,7 +7,7 @@ export MONO_IOMAP=all ALSA_CONFIG_PATH="$PWD/stubs/SoundCard/asoundrc"
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 mkdir -p TestResults
 status=0
-xvfb-run -a mono "$runner" bin/GearDictate4.Tests/GearDictate4.Tests.dll -xml TestResults/results.xml -noshadow || status=$?
+timeout 1800 xvfb-run -a mono "$runner" bin/GearDictate4.Tests/GearDictate4.Tests.dll -xml TestResults/results.xml -noshadow || status=$?
 python3 - <<'PY'
 import xml.etree.ElementTree as ET
 a = ET.parse("TestResults/results.xml").getroot().find("assembly")
