@@ -52,10 +52,7 @@ Public Class ConfigTests
         Return ann
     End Function
 
-    ''' <summary>The main window; its user32 calls go to the native stand-in built beside the program.</summary>
     Private Shared Function NewMain() As frmMain
-        Dim so As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libuser32.so")
-        If Not File.Exists(so) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "GearDictate4", "libuser32.so"), so)
         Return New frmMain()
     End Function
 

@@ -17,10 +17,6 @@ Public Class FilesTests
         CData = New DictationData
         GDHelper.GetRoutes(Nothing)
         Boundry = 0
-        ' The user32 stand-in (libuser32.so) is built beside the program only.
-        Dim here As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
-        Dim native As String = Path.Combine(here, "libuser32.so")
-        If Not File.Exists(native) Then File.Copy(Path.Combine(here, "..", "GearDictate4", "libuser32.so"), native)
         Dim f As New frmMain
         GetType(frmMain).GetField("IsDemo", Hidden).SetValue(f, True)
         Return f

@@ -70,12 +70,8 @@ Public Class RecordTests
         Return target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length).Invoke(target, args)
     End Function
 
-    ''' <summary>The main window's default instance; its constructor calls user32, whose stand-in
-    ''' (stubs/native) is built beside the program.</summary>
+    ''' <summary>The main window's default instance.</summary>
     Private Shared Function MainForm() As frmMain
-        Dim here As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
-        Dim native As String = Path.Combine(here, "libuser32.so")
-        If Not IO.File.Exists(native) Then IO.File.Copy(Path.Combine(here, "..", "GearDictate4", "libuser32.so"), native)
         Return GearDictate4.My.MyProject.Forms.frmMain
     End Function
 
