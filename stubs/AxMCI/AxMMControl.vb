@@ -164,22 +164,8 @@ Namespace AxMCI
         Private Sub OpenFile()
             StopDevice()
             If Not File.Exists(FileName) Then SetError(ErrFileNotFound, "Cannot find the specified file.") : Return
-            Dim data As Byte() = File.ReadAllBytes(FileName)
-            Dim pos As Integer = 12, tag As Integer = 0, audio As Byte() = Nothing
-            While pos + 8 <= data.Length
-                Dim id As String = System.Text.Encoding.ASCII.GetString(data, pos, 4)
-                Dim size As Integer = Math.Min(BitConverter.ToInt32(data, pos + 4), data.Length - pos - 8)
-                If id = "fmt " Then
-                    tag = BitConverter.ToInt16(data, pos + 8)
-                    _channels = BitConverter.ToInt16(data, pos + 10)
-                    _rate = BitConverter.ToInt32(data, pos + 12)
-                    _bits = BitConverter.ToInt16(data, pos + 22)
-                ElseIf id = "data" Then
-                    audio = New Byte(size - 1) {}
-                    Array.Copy(data, pos + 8, audio, 0, size)
-                End If
-                pos += 8 + size + (size And 1)
-            End While
+            Dim tag As Integer = 0
+            Dim audio As Byte() = MicrophoneStandIn.ReadWave(FileName, tag, _rate, _bits, _channels)
             If tag <> 1 OrElse audio Is Nothing OrElse (_bits <> 8 AndAlso _bits <> 16) OrElse _channels < 1 Then
                 _rate = 0
                 SetError(ErrInvalidFile, "The specified file cannot be played on the specified MCI device.")

@@ -63,25 +63,33 @@ Namespace SoundCardStandIn
         Public Shared Function LoadSource(ByVal path As String, ByVal rate As Integer, ByVal bits As Short, ByVal channels As Short) As Byte()
             If String.IsNullOrEmpty(path) OrElse Not File.Exists(path) Then Return New Byte() {}
             Try
-                Dim data As Byte() = File.ReadAllBytes(path)
-                Dim pos As Integer = 12, srcRate As Integer = 0, srcBits As Integer = 0, srcCh As Integer = 0
-                While pos + 8 <= data.Length
-                    Dim id As String = System.Text.Encoding.ASCII.GetString(data, pos, 4)
-                    Dim size As Integer = BitConverter.ToInt32(data, pos + 4)
-                    If id = "fmt " Then
-                        If BitConverter.ToInt16(data, pos + 8) <> 1 Then Return New Byte() {}
-                        srcCh = BitConverter.ToInt16(data, pos + 10)
-                        srcRate = BitConverter.ToInt32(data, pos + 12)
-                        srcBits = BitConverter.ToInt16(data, pos + 22)
-                    ElseIf id = "data" AndAlso srcRate > 0 Then
-                        size = Math.Min(size, data.Length - pos - 8)
-                        Return Convert(data, pos + 8, size, srcRate, srcBits, srcCh, rate, bits, channels)
-                    End If
-                    pos += 8 + size + (size And 1)
-                End While
+                Dim tag As Integer, srcRate As Integer, srcBits As Short, srcCh As Short
+                Dim audio As Byte() = ReadWave(path, tag, srcRate, srcBits, srcCh)
+                If tag = 1 AndAlso srcRate > 0 AndAlso audio IsNot Nothing Then Return Convert(audio, 0, audio.Length, srcRate, srcBits, srcCh, rate, bits, channels)
             Catch ex As IOException
             End Try
             Return New Byte() {}
+        End Function
+
+        ''' <summary>The first data chunk of a WAV file, with the format of its fmt chunk; Nothing without one.</summary>
+        Public Shared Function ReadWave(ByVal path As String, ByRef tag As Integer, ByRef rate As Integer, ByRef bits As Short, ByRef channels As Short) As Byte()
+            Dim data As Byte() = File.ReadAllBytes(path)
+            Dim pos As Integer = 12, audio As Byte() = Nothing
+            While pos + 8 <= data.Length
+                Dim id As String = System.Text.Encoding.ASCII.GetString(data, pos, 4)
+                Dim size As Integer = Math.Min(BitConverter.ToInt32(data, pos + 4), data.Length - pos - 8)
+                If id = "fmt " Then
+                    tag = BitConverter.ToInt16(data, pos + 8)
+                    channels = BitConverter.ToInt16(data, pos + 10)
+                    rate = BitConverter.ToInt32(data, pos + 12)
+                    bits = BitConverter.ToInt16(data, pos + 22)
+                ElseIf id = "data" AndAlso audio Is Nothing Then
+                    audio = New Byte(size - 1) {}
+                    Array.Copy(data, pos + 8, audio, 0, size)
+                End If
+                pos += 8 + size + (size And 1)
+            End While
+            Return audio
         End Function
 
         ''' <summary>PCM to PCM: nearest-sample rate change, channels mixed or copied, 8 or 16 bits.</summary>
