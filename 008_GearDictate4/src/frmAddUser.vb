@@ -36,7 +36,11 @@ Public Class frmAddUser
         txtUserID.Text = (nID + 1).ToString
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+    ''' <summary>
+    ''' Checks a new user's entry against the users that exist; shows why it is refused and focuses the
+    ''' box. nIDEntered is the ID entered.
+    ''' </summary>
+    Friend Shared Function ValidEntry(ByVal users As List(Of UserConfig), ByVal txtUserName As TextBox, ByVal txtUserID As TextBox, ByVal txtPassword As TextBox, ByVal txtReEnterPassword As TextBox, ByRef nIDEntered As Long) As Boolean
         Dim sName As String = txtUserName.Text.Trim
         Dim sSafe As String = sName
         Dim nID As Long
@@ -45,22 +49,31 @@ Public Class frmAddUser
         If sName.Length = 0 OrElse sName <> Configuration.GetDiskSafeNameString(sSafe) Then
             MessageBox.Show("Please enter a user name without the characters \ / : * ? "" < > |", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtUserName.Focus()
-        ElseIf _users.Exists(Function(u) String.Compare(u.UserName, sName, True) = 0) Then
+        ElseIf users.Exists(Function(u) String.Compare(u.UserName, sName, True) = 0) Then
             MessageBox.Show("User Name Already Exists!", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtUserName.Focus()
         ElseIf Not Long.TryParse(txtUserID.Text, nID) OrElse nID < 1 Then
             MessageBox.Show("The user ID must be a number above 0.", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtUserID.Focus()
-        ElseIf _users.Exists(Function(u) u.UserID = nID) Then
+        ElseIf users.Exists(Function(u) u.UserID = nID) Then
             MessageBox.Show("User ID Already Exists!", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtUserID.Focus()
         ElseIf txtPassword.Text <> txtReEnterPassword.Text Then
             MessageBox.Show("Your passwords do not match!", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtPassword.Focus()
         Else
+            nIDEntered = nID
+            Return True
+        End If
+        Return False
+    End Function
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Dim nID As Long
+        If ValidEntry(_users, txtUserName, txtUserID, txtPassword, txtReEnterPassword, nID) Then
+            Dim sName As String = txtUserName.Text.Trim
             If _newUser Is Nothing Then
                 _newUser = New UserConfig(True)
-                _newUser.UserName = sName
                 _newUser.UserTemplatePath = ""  ' the user's own folder under AppPath\Templates
             End If
             _newUser.UserName = sName

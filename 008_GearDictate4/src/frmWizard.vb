@@ -1,23 +1,10 @@
 Public Class frmWizard
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Dim sName As String = txtUserName.Text.Trim
-        Dim sSafe As String = sName
         Dim nID As Long
-
-        ' The user name names the user's folders, so it must be a valid file name.
-        If sName.Length = 0 OrElse sName <> Configuration.GetDiskSafeNameString(sSafe) Then
-            MessageBox.Show("Please enter a user name without the characters \ / : * ? "" < > |", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtUserName.Focus()
-        ElseIf Not Long.TryParse(txtUserID.Text, nID) OrElse nID < 1 Then
-            MessageBox.Show("The user ID must be a number above 0.", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtUserID.Focus()
-        ElseIf txtPassword.Text <> txtReEnterPassword.Text Then
-            MessageBox.Show("Your passwords do not match!", "Invalid Entry", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtPassword.Focus()
-        Else
+        If frmAddUser.ValidEntry(CConfig.CUser, txtUserName, txtUserID, txtPassword, txtReEnterPassword, nID) Then
             Dim user As New UserConfig(True)
-            user.UserName = sName
+            user.UserName = txtUserName.Text.Trim
             user.UserID = nID
             user.UserPass = txtPassword.Text
             user.UserTemplatePath = ""  ' the user's own folder under AppPath\Templates
