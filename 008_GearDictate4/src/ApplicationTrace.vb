@@ -108,6 +108,17 @@ Friend Class ApplicationTrace
         ToLog(message)
         Windows.Forms.MessageBox.Show(message, "Warning", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
     End Sub
+    ''' <summary>
+    ''' Opens a file, folder or page in the program Windows gives it. One that cannot be started (Mono
+    ''' has none) is logged, as ViewTodaysLogs does, and the program goes on.
+    ''' </summary>
+    Public Shared Sub StartProcess(ByVal fileName As String, Optional ByVal arguments As String = "")
+        Try
+            System.Diagnostics.Process.Start(fileName, arguments)
+        Catch ex As Exception
+            ToLog(ex.ToString)
+        End Try
+    End Sub
     Public Shared Sub ViewTodaysLogs()
         Try
             ' Uses the same name format as ToLog, so only the current day's file opens. Nothing

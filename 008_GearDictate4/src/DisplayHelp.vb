@@ -13,12 +13,7 @@ Friend Module DisplayHelp
     Private PicturePath As String = ""
 
     Public Sub OpenHelp()
-        ' A manual that no program can open is logged, as ApplicationTrace.ViewTodaysLogs does.
-        Try
-            If IsHelpValid() Then Process.Start(HelpPath)
-        Catch ex As Exception
-            ApplicationTrace.ToLog(ex.ToString)
-        End Try
+        If IsHelpValid() Then ApplicationTrace.StartProcess(HelpPath)
     End Sub
 
     ''' <summary>

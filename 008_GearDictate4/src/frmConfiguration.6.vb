@@ -11,12 +11,7 @@ Partial Public Class frmConfiguration
         ' The name uses a two-digit day. The transfer log below uses "d", with no leading zero, so
         ' the two patterns differ for days below 10. In both cases a missing file does nothing.
         Dim sFile As String = String.Format("{0}\Logs\{1}.txt", AppPath, Format(Now, "MMMddyyyy"))
-        ' A viewer that cannot be started is logged, as ApplicationTrace.ViewTodaysLogs does.
-        Try
-            If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", sFile)
-        Catch ex As Exception
-            ToLog(ex.ToString)
-        End Try
+        If File.Exists(sFile) Then ApplicationTrace.StartProcess("notepad.exe", sFile)
     End Sub
 
     Private Sub btnCurrentLog_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles btnFileTransferLog.HelpRequested, btnPreviousLog.HelpRequested, btnCurrentLog.HelpRequested, lblLogButtons.HelpRequested
@@ -39,22 +34,12 @@ Partial Public Class frmConfiguration
 
     Private Sub btnFileTransferLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileTransferLog.Click
         Dim sFile As String = String.Format("{0}\Logs\TRD{1}.txt", AppPath, Format(Now, "MMMdyyyy"))
-        ' A viewer that cannot be started is logged, as ApplicationTrace.ViewTodaysLogs does.
-        Try
-            If File.Exists(sFile) Then System.Diagnostics.Process.Start("notepad.exe", sFile)
-        Catch ex As Exception
-            ToLog(ex.ToString)
-        End Try
+        If File.Exists(sFile) Then ApplicationTrace.StartProcess("notepad.exe", sFile)
     End Sub
 
     Private Sub btnPreviousLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreviousLog.Click
         ' Passing a folder to Process.Start opens it in the shell's file browser.
-        ' A viewer that cannot be started is logged, as ApplicationTrace.ViewTodaysLogs does.
-        Try
-            If Directory.Exists(Path.Combine(AppPath, "Logs")) Then System.Diagnostics.Process.Start(Path.Combine(AppPath, "Logs"))
-        Catch ex As Exception
-            ToLog(ex.ToString)
-        End Try
+        If Directory.Exists(Path.Combine(AppPath, "Logs")) Then ApplicationTrace.StartProcess(Path.Combine(AppPath, "Logs"))
     End Sub
 
     Private Sub chkConfigPass_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkConfigPass.CheckedChanged

@@ -40,11 +40,7 @@ Public Class frmHelp
     End Sub
 
     Private Sub btnOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
-        Try
-            System.Diagnostics.Process.Start(_HelpFile)
-        Catch ex As Exception
-            ApplicationTrace.ToLog(ex.ToString)
-        End Try
+        ApplicationTrace.StartProcess(_HelpFile)
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click

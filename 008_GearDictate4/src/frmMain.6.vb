@@ -560,11 +560,7 @@ Partial Public Class frmMain
 
     Private Sub mnuFeature_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFeature.Click
 
-        Try
-            Process.Start("http://www.dictation-vendor.example/features/feature.htm")
-        Catch ex As Exception
-            ToLog(ex.ToString)
-        End Try
+        ApplicationTrace.StartProcess("http://www.dictation-vendor.example/features/feature.htm")
 
     End Sub
 
@@ -593,11 +589,7 @@ Partial Public Class frmMain
 
     Private Sub mnuKnowledgeBase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuKnowledgeBase.Click
 
-        Try
-            Process.Start("http://www.dictation-vendor.example/support/knowledge-base/")
-        Catch ex As Exception
-            ToLog(ex.ToString)
-        End Try
+        ApplicationTrace.StartProcess("http://www.dictation-vendor.example/support/knowledge-base/")
 
     End Sub
 
@@ -650,14 +642,9 @@ Partial Public Class frmMain
         ' exist.
         Dim temp As String = String.Format("{0}\Logs\{1}.txt", AppPath, Format(Now, "MMMddyyyy"))
 
-        ' A viewer that cannot be started is logged, as ApplicationTrace.ViewTodaysLogs does.
-        Try
-            If File.Exists(temp) Then
-                Process.Start("notepad.exe", temp)
-            End If
-        Catch ex As Exception
-            ToLog(ex.ToString)
-        End Try
+        If File.Exists(temp) Then
+            ApplicationTrace.StartProcess("notepad.exe", temp)
+        End If
 
     End Sub
 
