@@ -72,11 +72,10 @@ Public Class frmAddUser
         Dim nID As Long
         If ValidEntry(_users, txtUserName, txtUserID, txtPassword, txtReEnterPassword, nID) Then
             Dim sName As String = txtUserName.Text.Trim
-            If _newUser Is Nothing Then
-                _newUser = New UserConfig(True)
-                _newUser.UserTemplatePath = ""  ' the user's own folder under AppPath\Templates
-            End If
+            Dim bCreate As Boolean = _newUser Is Nothing
+            If bCreate Then _newUser = New UserConfig(True)
             _newUser.UserName = sName
+            If bCreate Then _newUser.UserTemplatePath = ""  ' the user's own folder under AppPath\Templates
             _newUser.UserID = nID
             _newUser.UserPass = txtPassword.Text
             Me.DialogResult = Windows.Forms.DialogResult.OK

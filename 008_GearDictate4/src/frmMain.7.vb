@@ -672,7 +672,7 @@ Partial Public Class frmMain
                 If WriteDemographics(CompleteFile, nLength, False, False, False, False) Then
                     ' Each successful incomplete save adds one to the waiting-job count.
                     StatUserWaitJob += 1
-                    If CConfig.bAudit Then ApplicationTrace.ToLog("Dictation " & StudioControl1.FileName & " saved incomplete.")
+                    If CConfig.bAudit Then ApplicationTrace.ToLog("Dictation " & CompleteFile & " saved incomplete.")
                     Cursor.Current = Cursors.Default
                 Else
                     Cursor.Current = Cursors.Default

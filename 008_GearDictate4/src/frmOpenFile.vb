@@ -90,7 +90,7 @@ Public Class frmOpenFile
         For Each FileName As String In info
 
             'We don't want files that are currently open
-            If FileName.ToLower <> CurrentFile.ToLower Then
+            If FileName.Replace("\"c, "/"c).ToLower <> CurrentFile.Replace("\"c, "/"c).ToLower Then
 
                 'This will test for WAV files and MP3 as well depending on the property-set,
                 'and for the user name
@@ -123,7 +123,7 @@ Public Class frmOpenFile
         For Each FileName As String In info
 
             'We don't want files that are currently open
-            If FileName.ToLower <> CurrentFile.ToLower Then
+            If FileName.Replace("\"c, "/"c).ToLower <> CurrentFile.Replace("\"c, "/"c).ToLower Then
 
                 'This will test for WAV files and MP3 as well depending on the property-set,
                 'and for the user name

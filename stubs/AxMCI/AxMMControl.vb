@@ -129,7 +129,7 @@ Namespace AxMCI
 
         Private Function ToBytes(ByVal ms As Integer) As Integer
             Dim align As Integer = _channels * (_bits \ 8)
-            Return Math.Min(_audio.Length, CInt(CLng(ms) * _rate * align \ 1000) \ align * align)
+            Return Math.Min(_audio.Length, (CInt(CLng(ms) * _rate * align \ 1000) \ align) * align)
         End Function
 
         ''' <summary>Ends playing (keeping the reached position) or recording (inserting the input at the position).</summary>
