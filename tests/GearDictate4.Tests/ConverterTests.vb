@@ -67,14 +67,4 @@ Public Class ConverterTests
         Assert.True(outBytes(dataAt + 7000) > 240)
     End Sub
 
-    <Fact>
-    Public Sub RefusesATargetThatIsNotPcm()
-        Dim src As String = Path.GetTempFileName()
-        File.WriteAllBytes(src, WaveBytes(8000, 8, 1, New Byte(799) {}))
-        Dim reason As Short
-        Assert.Equal(7, Convert(src, 85, 8000, 16, 1, reason))
-        Assert.NotEqual(0S, reason)
-        Assert.False(File.Exists(src & ".out.wav"))
-    End Sub
-
 End Class

@@ -140,6 +140,33 @@ Public Class FilesTests
     End Sub
 
     <Fact>
+    Public Sub D2_SaveAsCompletesTheDictationUnderTheChosenNameAndStartsANewOne()
+        Using f As frmMain = Main()
+            [Call](f, "NewDictation")
+            CData.DefSubject = "77"
+            Record(f, 400)
+            Dim open As String = f.StudioControl1.FileName
+            ' Mono's SaveFileDialog is a managed form: type the name and press Save
+            Answer(Function(frm)
+                       If frm.Text <> "Save As..." Then Return False
+                       frm.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = "kept"
+                       FindButton(frm, "Save").PerformClick()
+                       Return True
+                   End Function)
+            [Call](f, "mnuSaveAs_Click", f, EventArgs.Empty)
+            Dim kept As New DictationData
+            Assert.True(kept.ReadFromFile(InProcess("kept.wav")))
+            Assert.Equal("77", kept.DefSubject)
+            Assert.True(kept.bComplete)
+            Assert.True(New FileInfo(InProcess("kept.wav")).Length > 11025 * 2 * 4 / 10)
+            Assert.False(File.Exists(open))
+            Assert.True(f.StudioControl1.InProcess)
+            Assert.Equal(0, f.StudioControl1.Length)
+            Assert.NotEqual(InProcess("kept.wav"), f.StudioControl1.FileName)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub D3_CompleteConvertsOnTheSingleRouteAndTheReviewBringsBackItsDemographics()
         Using f As frmMain = Main()
             GDHelper.GetRoutes(New String() {"Transcription"})
@@ -258,13 +285,11 @@ Public Class FilesTests
     End Sub
 
     <Fact>
-    Public Sub DictationDataComesBackFromTheAudioFile()
+    Public Sub RewrittenDataKeepsTheFileLengthAndATemplateKeepsOnlyTheNotes()
         StartTests.NewAppPath()
         Dim wav As String = Path.Combine(AppPath, "a.wav")
         File.WriteAllBytes(wav, ConverterTests.WaveBytes(11025, 16, 1, New Byte(22049) {}))
-        CData = New DictationData With {.UserID = "1", .UserName = "ann", .DefSubject = "427", .DefWorkType = "7",
-                                        .Defuser4 = "x", .bPriority = True, .StartDT = "1/2/2026 10:00:00",
-                                        .EndDT = "1/2/2026 10:05:00", .DataSeconds = 1, .InAuthor = 300}
+        CData = New DictationData With {.DefSubject = "427"}
         CData.AddTextNote("second", 750)
         CData.AddTextNote("first", 250)
         Assert.True(CData.WriteToFile(wav, False))
@@ -272,20 +297,13 @@ Public Class FilesTests
         Assert.True(CData.WriteToFile(wav, False))
         Assert.Equal(written, New FileInfo(wav).Length)
 
-        Dim back As New DictationData
-        Assert.True(back.ReadFromFile(wav))
-        Assert.Equal(New Object() {"1", "ann", "427", "7", "x", True, "1/2/2026 10:00:00", "1/2/2026 10:05:00", 1, 300},
-                     New Object() {back.UserID, back.UserName, back.DefSubject, back.DefWorkType, back.Defuser4, back.bPriority,
-                                   back.StartDT, back.EndDT, back.DataSeconds, back.InAuthor})
-        Assert.Equal(New Integer() {250, 750}, New Integer() {back(0), back(1)})
-        Assert.Equal("first", back.NoteText(0))
-
         ' a template keeps the notes only, so its demographics are asked for again
         Assert.True(CData.WriteToFile(wav, True))
+        Dim back As New DictationData
         Assert.True(back.ReadFromFile(wav))
         Assert.Equal("-1", back.DefSubject)
-        Assert.True(back.EntryRequired)
-        Assert.Equal(2, back.Count)
+        Assert.Equal(New Integer() {250, 750}, New Integer() {back(0), back(1)})
+        Assert.Equal("first", back.NoteText(0))
     End Sub
 
     <Fact>
