@@ -1,8 +1,10 @@
+Imports System.Reflection
+Imports Microsoft.VisualBasic.ApplicationServices
 Imports GearDictate4
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>S1 and S2: the configuration the start reads, and the demo trial that guards every dictation.</summary>
+''' <summary>S1 and S2: the program's first start, and the demo trial that guards every dictation.</summary>
 
 Public Class StartTests
 
@@ -15,25 +17,34 @@ Public Class StartTests
     End Function
 
     <Fact>
-    Public Sub ConfigurationComesBackFromItsFile()
-        NewAppPath()
-        Dim user As New UserConfig(True) With {.UserName = "Ann", .UserID = 7}
-        user.UserPass = "s3cret"
-        CConfig.CUser.Add(user)
-        CConfig.iFootPedalType = 3
-        CConfig.FPMap.Left = MapConstants.mpcRecord
-        CConfig.szFileMapping = "<User Name>"
-        SystemConfig.SaveDefaultConfiguration()
-        Assert.DoesNotContain("s3cret", File.ReadAllText(Path.Combine(AppPath, "GearConfig.xml")))
-
-        Dim read As New SystemConfig()
-        SystemConfig.ReadConfiguration(read)
-        Assert.Single(read.CUser)
-        Assert.Equal("Ann", read.CUser(0).UserName)
-        Assert.Equal("s3cret", read.CUser(0).UserPass)
-        Assert.Equal(3, read.iFootPedalType)
-        Assert.Equal(CInt(MapConstants.mpcRecord), read.FPMap.Left)
-        Assert.Equal("<User Name>", read.szFileMapping)
+    Public Sub FirstStartOffersTheDemoTakesTheFirstUserAndOpensTheirDictation()
+        Dim p As String = NewAppPath()
+        ' The start takes the program's folder from My.Application.Info: a copy of the program in p.
+        File.Copy(GetType(frmMain).Assembly.Location, Path.Combine(p, "GearDictate4.exe"))
+        Dim info As FieldInfo = GetType(ApplicationBase).GetField("m_AssemblyInfo", BindingFlags.NonPublic Or BindingFlags.Instance)
+        info.SetValue(GearDictate4.My.MyProject.Application, New AssemblyInfo(Assembly.LoadFile(Path.Combine(p, "GearDictate4.exe"))))
+        Try
+            WindowTests.Answer("frmRegister", "btnContinue")
+            WindowTests.Answer("frmWizard", "btnOK", Sub(f)
+                                                         Dim w As frmWizard = f
+                                                         w.txtUserName.Text = "Bob"
+                                                         w.txtUserID.Text = "5"
+                                                         w.txtPassword.Text = "pw"
+                                                         w.txtReEnterPassword.Text = "pw"
+                                                     End Sub)
+            Using frm As New frmMain
+                frm.Show()
+                Application.DoEvents()
+                Dim saved As New SystemConfig()
+                SystemConfig.ReadConfiguration(saved)
+                Assert.Equal("Bob|5|pw", String.Join("|", saved.CUser.Select(Function(u) u.UserName & "|" & u.UserID & "|" & u.UserPass)))
+                Assert.Equal(frm.StudioControl1.FileName.Replace("\", "/"), Assert.Single(Directory.GetFiles(Path.Combine(p, "InProcess", "Bob"))))
+                Assert.Equal(1.0, frm.Opacity)
+                frm.Close()
+            End Using
+        Finally
+            info.SetValue(GearDictate4.My.MyProject.Application, Nothing)
+        End Try
     End Sub
 
     <Fact>

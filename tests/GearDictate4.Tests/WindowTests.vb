@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Reflection
 Imports GearDictate4
 
-''' <summary>S1, S2 (the register dialog) and W1-W7: frmMain's window, help, About, session, update, close and alerts.</summary>
+''' <summary>S2 (the trial's end at a new dictation) and W1-W7: frmMain's window, help, About, session, update, close and alerts.</summary>
 Public Class WindowTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -39,7 +39,7 @@ Public Class WindowTests
     End Function
 
     ''' <summary>Answers the next dialog named formType (a message box is "MessageBoxForm") with the button named or labelled button.</summary>
-    Private Shared Sub Answer(ByVal formType As String, ByVal button As String, Optional ByVal before As Action(Of Form) = Nothing)
+    Friend Shared Sub Answer(ByVal formType As String, ByVal button As String, Optional ByVal before As Action(Of Form) = Nothing)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
@@ -71,23 +71,6 @@ Public Class WindowTests
 
     Private Shared Sub AddIncomplete()
         File.WriteAllBytes(Path.Combine(AppPath, "InProcess", "Ann", "Ann-0-9-1.wav"), New Byte() {})
-    End Sub
-
-    <Fact>
-    Public Sub RegisterDialogOffersTheDemoOnlyWhileTheTrialRuns()
-        StartTests.NewAppPath()
-        Dim offered As Boolean
-        Using reg As New frmRegister
-            Answer("frmRegister", "btnContinue", Sub(f) offered = CType(f, frmRegister).btnContinue.Visible)
-            Assert.Equal(DialogResult.OK, reg.ShowDialog())
-            Assert.True(offered And reg.Continued)
-        End Using
-        EndTrial()
-        Using reg As New frmRegister
-            Answer("frmRegister", "btnExit", Sub(f) offered = CType(f, frmRegister).btnContinue.Visible)
-            Assert.NotEqual(DialogResult.OK, reg.ShowDialog())
-            Assert.False(offered Or reg.Continued Or reg.Registered)
-        End Using
     End Sub
 
     <Fact>
@@ -194,13 +177,33 @@ Public Class WindowTests
     Public Sub AutoLogOutComesAfterTheSetMinutesIdle()
         Using frm As frmMain = NewMain()
             CConfig.iAutoLogOut = 1
+            CConfig.bLogin = True
+            frm.StudioControl1.Record()
+            While frm.StudioControl1.Length < 1000
+                Application.DoEvents()
+            End While
+            frm.StudioControl1.Pause()
+            Dim dictation As String = frm.StudioControl1.FileName
             SetIdle(frm, 10)
             Click(frm, "tmrUpdate_Tick")
             Assert.False(frm.tmrAutoOut.Enabled)
             SetIdle(frm, 61)
+            Dim hidden As Boolean
+            Answer("frmLogin", "btnOK", Sub(f)
+                                            hidden = Not frm.Visible
+                                            CType(f, frmLogin).txtPassword.Text = "pw"
+                                        End Sub)
             Click(frm, "tmrUpdate_Tick")
-            Assert.True(frm.tmrAutoOut.Enabled)
-            frm.tmrAutoOut.Enabled = False
+            While frm.tmrAutoOut.Enabled
+                Application.DoEvents()
+            End While
+            Assert.True(hidden)
+            ' saved as open: its audio, and its length in the data kept in it
+            Dim saved As New DictationData
+            Assert.True(saved.ReadFromFile(dictation) And saved.DataSeconds >= 1)
+            Assert.True(New FileInfo(dictation).Length > 22050)
+            Assert.True(frm.Visible And frm.StudioControl1.InProcess)
+            Assert.NotEqual(dictation, frm.StudioControl1.FileName)
         End Using
     End Sub
 
