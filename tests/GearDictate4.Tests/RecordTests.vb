@@ -30,22 +30,22 @@ Public Class RecordTests
         Return b.Skip(p + 8).Take(BitConverter.ToInt32(b, p + 4)).ToArray()
     End Function
 
-    ''' <summary>A StudioControl with a dictation open, as frmMain sets it up: a new one, or one holding audio.
+    ''' <summary>Opens on the main window's StudioControl1 a dictation of user "ann" in a fresh program folder, as one
+    ''' opened from the folder list (with Mono's separators): a new one, or one holding audio.
     ''' The microphone gives the tone of micMs, then silence.</summary>
-    Private Shared Function NewStudio(ByVal micMs As Integer, Optional ByVal audio As Byte() = Nothing) As StudioControl
+    Private Shared Function Open(ByVal main As frmMain, ByVal micMs As Integer, Optional ByVal audio As Byte() = Nothing) As frmMain
         Dim app As String = StartTests.NewAppPath()
         Environment.SetEnvironmentVariable("GD_STUB_MIC", If(micMs > 0, WriteWave(Path.Combine(app, "mic.wav"), Tone(micMs)), Nothing))
-        CCurrent = New UserConfig(True)
+        CCurrent = New UserConfig(True) With {.UserName = "ann"}
         CData = New DictationData()
-        CurrentFile = Path.Combine(app, "dictation.wav")
-        Dim studio As New StudioControl With {.Size = New Drawing.Size(500, 60)}
-        studio.InitializeControl()
+        CurrentFile = Path.Combine(Directory.CreateDirectory(Path.Combine(app, "InProcess", "ann")).FullName, "d.wav")
+        main.StudioControl1.InitializeControl()
         If audio Is Nothing Then
-            Assert.True(studio.NewDictation())
+            Assert.True(main.StudioControl1.NewDictation())
         Else
-            Assert.True(studio.OpenDictation(WriteWave(CurrentFile, audio)))
+            Assert.True(main.StudioControl1.OpenDictation(WriteWave(CurrentFile, audio)))
         End If
-        Return studio
+        Return main
     End Function
 
     Private Shared Sub Wait(ByVal ms As Integer)
@@ -64,6 +64,16 @@ Public Class RecordTests
 
     Private Shared Sub Click(ByVal studio As StudioControl, ByVal x As Integer, ByVal y As Integer)
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(studio, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>The user's press of a panel button of the main window (pbxPlay, pbxForward ...), held ms:
+    ''' its MouseDown, Click and MouseUp handlers in the order Windows calls them.</summary>
+    Private Shared Sub Press(ByVal main As frmMain, ByVal button As String, Optional ByVal ms As Integer = 0, Optional ByVal mouse As MouseButtons = MouseButtons.Left)
+        Dim e As New MouseEventArgs(mouse, 1, 5, 5, 0)
+        Invoke(main, button & "_MouseDown", main, e)
+        Wait(ms)
+        Invoke(main, button & "_Click", main, e)
+        Invoke(main, button & "_MouseUp", main, e)
     End Sub
 
     Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
@@ -101,55 +111,62 @@ Public Class RecordTests
 
     <Fact>
     Public Sub R1_RecordPauseResumeAndSilenceDetection()
-        Using studio As StudioControl = NewStudio(600)
-            Dim started As Integer, silent As New List(Of Boolean)
-            AddHandler studio.SetRecordStarted, Sub() started += 1
-            AddHandler studio.SilenceDetected, Sub(s) silent.Add(s)
-            ' 300 ms of the tone, a pause (the rest of the tone is not kept), 200 ms of silence
-            studio.Record()
+        Using main As frmMain = Open(New frmMain, 600)
+            Dim sc As StudioControl = main.StudioControl1
+            ' 300 ms of the tone, the hardware Pause holds the recording (the rest of the tone is not kept), Record resumes: 200 ms of silence
+            Press(main, "pbxRecord")
             Wait(300)
-            Assert.True(studio.RecordPause())
+            Assert.Equal("Record (Overwrite)", main.lblActivity.Text)
+            Invoke(main, "DoHardwareFunction", 0, True)
+            Assert.Equal("Paused Recording", main.lblActivity.Text)
             Wait(400)
-            Assert.True(studio.RecordResume())
+            Invoke(main, "DoHardwareFunction", 2, True)
             Wait(200)
-            studio.Pause()
-            Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
+            Press(main, "pbxPause")
+            Assert.Equal(StudioControl.enumAudioMode.Idle, sc.Mode)
+            Assert.Equal("Pause", main.lblActivity.Text)
             Dim kept As Byte() = DataOf(CurrentFile)
             Assert.InRange(kept.Length, 400 * 22, 650 * 22)
             Assert.Equal(Tone(250), kept.Take(Tone(250).Length))
             Assert.True(kept.Skip(Tone(400).Length).All(Function(b) b = 0))
-            Assert.Equal(studio.Length, studio.Position)
+            Assert.Equal(sc.Length, sc.Position)
 
-            ' voice-activated: after 200 ms of silence nothing more is written
-            studio.ChangeSilenceDetection(True, 3277, 200)
-            RecordFor(studio, 700)
-            Assert.Equal({True}, silent)
+            ' voice-activated, as the user's options set it: after 200 ms of silence nothing more is written
+            CCurrent.EnableSilenceDetection = True
+            CCurrent.SilenceMinLength = 200
+            Invoke(main, "SetUpDefaults")
+            Press(main, "pbxRecord")
+            Wait(700)
+            Assert.Equal("Silence Detected", GearDictate4.My.MyProject.Forms.frmOnScreenDisplay.lblTitle.Text)
+            Press(main, "pbxPause")
             Assert.InRange(DataOf(CurrentFile).Length - kept.Length, 100 * 22, 300 * 22)
-            Assert.Equal(2, started)
         End Using
     End Sub
 
     <Fact>
     Public Sub R1_MaximumLengthStopsTheRecording()
-        Using studio As StudioControl = NewStudio(0)
+        Using main As frmMain = Open(New frmMain, 0)
+            Dim studio As StudioControl = main.StudioControl1
             CCurrent.MaxDictationSize = 300
             CCurrent.EnforceMaxSize = True
-            Dim shown As Integer
-            AddHandler studio.SetMaximumDisplay, Sub() shown += 1
-            studio.Record()
-            Wait(700)
-            Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
-            Assert.Equal((300 * 22050 \ 1000 \ 2) * 2, DataOf(CurrentFile).Length)
-            studio.Record()
-            Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
-            Assert.Equal(2, shown)
+            Dim asked As List(Of String) = WithDialogs(DialogResult.OK, Nothing,
+                Sub()
+                    studio.Record()
+                    Wait(700)
+                    Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
+                    Assert.Equal((300 * 22050 \ 1000 \ 2) * 2, DataOf(CurrentFile).Length)
+                    studio.Record()
+                    Assert.Equal(StudioControl.enumAudioMode.Idle, studio.Mode)
+                End Sub)
+            Assert.Equal({"Maximum Size Reached", "Maximum Size Reached"}, asked)
         End Using
     End Sub
 
     <Fact>
     Public Sub R1_InsertOverwriteAndAppendRules()
         Dim base As Byte() = Tone(1000)
-        Using studio As StudioControl = NewStudio(0, base)
+        Using main As frmMain = Open(New frmMain, 0, base)
+            Dim studio As StudioControl = main.StudioControl1
             ' insert at 500 ms: the recording goes in, all of the rest is kept after it
             studio.SeekTo(500)
             studio.RecordModeToggle()
@@ -190,92 +207,93 @@ Public Class RecordTests
 
     <Fact>
     Public Sub R2_PlayPauseSeekModesHomeEndAndClick()
-        Using studio As StudioControl = NewStudio(0, Tone(5000))
-            Dim shown As New List(Of String)
-            AddHandler studio.SetPlayDisplay, Sub() shown.Add("Play")
-            AddHandler studio.SetPauseDisplay, Sub() shown.Add("Pause")
-            AddHandler studio.SetHomeDisplay, Sub() shown.Add("Home")
-            AddHandler studio.SetEndDisplay, Sub() shown.Add("End")
-            studio.Play()
+        Using main As frmMain = Open(New frmMain, 0, Tone(5000))
+            Dim sc As StudioControl = main.StudioControl1
+            Press(main, "pbxPlay")
             Wait(300)
-            Assert.Equal(StudioControl.enumAudioMode.Play, studio.Mode)
-            Assert.InRange(studio.Position, 200, 600)
-            studio.Pause()
-            Dim stopped As Integer = studio.Position
+            Assert.Equal(StudioControl.enumAudioMode.Play, sc.Mode)
+            Assert.Equal("Play", main.lblActivity.Text)
+            Assert.InRange(sc.Position, 200, 600)
+            Press(main, "pbxPause")
+            Assert.Equal("Pause", main.lblActivity.Text)
+            Dim stopped As Integer = sc.Position
             Wait(150)
-            Assert.Equal(stopped, studio.Position)
+            Assert.Equal(stopped, sc.Position)
 
             ' single: one step of AudioSeekInt seconds per press
             CCurrent.AudioCueType = UserConfig.enumCueType.SingleRewind
             CCurrent.AudioSeekInt = 1
-            studio.FF()
-            Assert.Equal(stopped + 1000, studio.Position)
-            studio.Rewind()
-            Assert.Equal(stopped, studio.Position)
+            Press(main, "pbxForward")
+            Assert.Equal(stopped + 1000, sc.Position)
+            Press(main, "pbxRewind")
+            Assert.Equal(stopped, sc.Position)
 
-            ' continuous: a step now and one each 500 ms until Pause; proportional steps grow
+            ' continuous: a step at the press and one each 500 ms while it is held; proportional steps grow.
+            ' A right click on Rewind goes to the start, on Forward to the end.
             CCurrent.AudioCueType = UserConfig.enumCueType.ContinuousRewind
-            studio.Home()
-            studio.FF()
-            Wait(650)
-            studio.Pause()
-            Assert.Equal(2000, studio.Position)
+            Press(main, "pbxRewind", 0, MouseButtons.Right)
+            Press(main, "pbxForward", 650)
+            Assert.Equal(2000, sc.Position)
             CCurrent.AudioCueType = UserConfig.enumCueType.ProportionalRewind
-            studio.Home()
-            studio.FF()
-            Wait(650)
-            studio.Pause()
-            Assert.Equal(2500, studio.Position)
+            Press(main, "pbxRewind", 0, MouseButtons.Right)
+            Press(main, "pbxForward", 650)
+            Assert.Equal(2500, sc.Position)
+            Assert.Equal(StudioControl.enumAudioMode.Idle, sc.Mode)
 
-            studio.ToEnd()
-            Assert.Equal(5000, studio.Position)
-            studio.Home()
-            Assert.Equal(0, studio.Position)
-            Click(studio, 250, 30)
-            Assert.InRange(studio.Position, 2490, 2520)
-            Assert.Equal({"Play", "Pause"}, shown.Take(2))
-            Assert.Equal({"End", "Home"}, shown.Skip(shown.Count - 2))
+            Press(main, "pbxForward", 0, MouseButtons.Right)
+            Assert.Equal(5000, sc.Position)
+            Assert.Equal("At End", main.lblActivity.Text)
+            Press(main, "pbxRewind", 0, MouseButtons.Right)
+            Assert.Equal(0, sc.Position)
+            Assert.Equal("At Start", main.lblActivity.Text)
+            Click(sc, (sc.ClientSize.Width - 1) \ 2, 30)
+            Assert.InRange(sc.Position, 2480, 2510)
         End Using
     End Sub
 
     <Fact>
     Public Sub N4_PriorityDeleteMarkAndRecordMode()
-        Using studio As StudioControl = NewStudio(0, Tone(1000))
-            Dim priorities As New List(Of Boolean), modes As New List(Of IAudioComponent.recordTargetMode)
-            AddHandler studio.SetPriorityDisplay, Sub(p) priorities.Add(p)
-            AddHandler studio.SetRecordModeDisplay, Sub(m) modes.Add(m)
-            studio.TogglePriority()
+        Using main As frmMain = Open(New frmMain, 0, Tone(1000))
+            Dim sc As StudioControl = main.StudioControl1
+            Invoke(main, "btnPriority_Click", main, EventArgs.Empty)
             Assert.True(CData.bPriority)
-            studio.TogglePriority()
-            Assert.Equal({True, False}, priorities)
+            Invoke(main, "btnPriority_Click", main, EventArgs.Empty)
+            Assert.False(CData.bPriority)
 
-            studio.RecordModeToggle()
-            studio.AppendModeToggle()
-            studio.AppendModeToggle()
-            studio.AppendModeToggle()
-            studio.RecordModeToggle()
-            Assert.Equal({"RecordInsert", "RecordAppend", "RecordInsert", "RecordAppend", "RecordInsert"}, modes.Select(Function(m) m.ToString()))
+            ' the button takes turns between overwrite and insert; append mode (from the user's options) and protected mode refuse it
+            Dim toggle = Sub() Invoke(main, "btnToggleRecordMode_Click", main, EventArgs.Empty)
+            toggle()
+            Assert.Equal("Insert", main.lblRecordMode.Text)
+            CCurrent.AppendMode = True
+            Invoke(main, "SetUpDefaults")
+            Assert.Equal("Append", main.lblRecordMode.Text)
+            Dim asked As List(Of String) = WithDialogs(DialogResult.OK, Nothing,
+                Sub()
+                    toggle()
+                    CCurrent.AppendMode = False
+                    CCurrent.ProtectedMode = True
+                    Invoke(main, "SetUpDefaults")
+                    toggle()
+                End Sub)
+            Assert.Equal({"Append Mode", "Protected Mode"}, asked)
+            Assert.Equal("Insert", main.lblRecordMode.Text)
 
             ' two marks, then Yes deletes the audio between them
-            studio.SeekTo(200)
-            studio.SetDeleteMark()
-            studio.SeekTo(700)
-            Dim asked As List(Of String) = WithDialogs(DialogResult.Yes, Nothing, Sub() studio.SetDeleteMark())
+            sc.SeekTo(200)
+            Invoke(main, "btnSetDeleteMark_Click", main, EventArgs.Empty)
+            sc.SeekTo(700)
+            asked = WithDialogs(DialogResult.Yes, Nothing, Sub() Invoke(main, "btnSetDeleteMark_Click", main, EventArgs.Empty))
             Assert.Equal({"Delete Marks"}, asked)
             Dim base As Byte() = Tone(1000)
             Assert.Equal(base.Take(4410).Concat(base.Skip(15434)), DataOf(CurrentFile))
-            Assert.Equal(200, studio.Position)
+            Assert.Equal(200, sc.Position)
         End Using
     End Sub
 
     <Fact>
     Public Sub N1_TextNoteAtThePositionWithItsMarkerKeptOnSave()
-        Dim main As frmMain = MainForm()
-        Using studio As StudioControl = NewStudio(0, Tone(3000))
-            studio.Dispose()
-        End Using
+        Dim main As frmMain = Open(MainForm(), 0, Tone(3000))
         Dim sc As StudioControl = main.StudioControl1
-        Assert.True(sc.OpenDictation(CurrentFile))
         sc.SeekTo(2000)
         ' Insert Text: the note dialog, typed and OK'd, stores the note at the position
         WithDialogs(DialogResult.OK, Sub(f)
@@ -308,22 +326,18 @@ Public Class RecordTests
 
     <Fact>
     Public Sub N2_AudioNoteRecordedByTheHardwareKeysSavedAndCancelled()
-        Dim main As frmMain = MainForm()
-        Dim app As String = StartTests.NewAppPath()
-        Environment.SetEnvironmentVariable("GD_STUB_MIC", WriteWave(Path.Combine(app, "mic.wav"), Tone(600)))
-        CCurrent = New UserConfig(True) With {.UserName = "ann"}
-        CData = New DictationData()
-        Directory.CreateDirectory(Path.Combine(app, "InProcess", "ann"))
-        ' as a dictation opened from the folder list, with Mono's separators
-        CurrentFile = Path.Combine(app, "InProcess", "ann", "d.wav")
-        Assert.True(main.StudioControl1.NewDictation())
+        Dim main As frmMain = Open(MainForm(), 600)
         Dim nte As String = Path.ChangeExtension(CurrentFile, ".nte")
         Dim key = Sub(f As Integer) Invoke(main, "DoHardwareFunction", f, True)
-        Dim recorded, played As Integer
+        Dim paused, recorded, played As Integer
 
-        ' Record Dictation Note: the keys record, stop, go to the start, play and save
+        ' Record Dictation Note: the keys record, stop, record a second take, go to the start, play and save
         Dim asked As List(Of String) = WithDialogs(DialogResult.No, Sub(f)
                                                                         Dim note As frmAudioNote = DirectCast(f, frmAudioNote)
+                                                                        key(2)
+                                                                        Wait(400)
+                                                                        key(0)
+                                                                        paused = note.MM.Position
                                                                         key(2)
                                                                         Wait(400)
                                                                         key(0)
@@ -335,11 +349,14 @@ Public Class RecordTests
                                                                         key(14)
                                                                     End Sub, Sub() Invoke(main, "RecordAudioNote"))
         Assert.Empty(asked)
-        Assert.InRange(recorded, 300, 500)
+        Assert.InRange(paused, 300, 500)
+        Assert.InRange(recorded - paused, 300, 500)
         Assert.InRange(played, 100, 400)
-        Dim saved As Byte() = DataOf(nte)
+        ' both takes, the first intact up to the pause and the second (the tone again) from there
+        Dim saved As Byte() = DataOf(nte), at As Integer = (paused * 22050 \ 1000 \ 2) * 2
         Assert.InRange(saved.Length, recorded * 22050 \ 1000 - 50, recorded * 22050 \ 1000 + 50)
-        Assert.Equal(Tone(250), saved.Take(Tone(250).Length))
+        Assert.Equal(Tone(600).Take(at), saved.Take(at))
+        Assert.Equal(Tone(250), saved.Skip(at).Take(Tone(250).Length))
 
         ' opened again it holds the note; Cancel deletes it
         Dim again As Integer
