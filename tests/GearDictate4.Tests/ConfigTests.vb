@@ -27,20 +27,7 @@ Public Class ConfigTests
 
     ''' <summary>An answer that clicks the window's button showing text.</summary>
     Private Shared Function Click(ByVal text As String) As Action(Of Form)
-        Return Sub(f) Buttons(f).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
-    End Function
-
-    Private Shared Iterator Function Buttons(ByVal parent As Control) As IEnumerable(Of Button)
-        For Each c As Control In parent.Controls
-            If TypeOf c Is Button Then Yield DirectCast(c, Button)
-            For Each b As Button In Buttons(c)
-                Yield b
-            Next
-        Next
-    End Function
-
-    Private Shared Function Run(ByVal target As Object, ByVal method As String, ParamArray args As Object()) As Object
-        Return target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+        Return Sub(f) FindButton(f, text).PerformClick()
     End Function
 
     ''' <summary>A fresh program folder whose one user, Ann, is the current user.</summary>
@@ -52,24 +39,20 @@ Public Class ConfigTests
         Return ann
     End Function
 
-    Private Shared Function NewMain() As frmMain
-        Return New frmMain()
-    End Function
-
     <Fact>
     Public Sub OptionsOkSavesTheNewUserAndCancelKeepsTheFile()
         Setup()
         Dim file As String = Path.Combine(AppPath, "GearConfig.xml")
-        Using main As frmMain = NewMain()
+        Using main As frmMain = New frmMain()
             Dim options As Action(Of Form) =
                 Sub(f)
                     Dim c As frmConfiguration = DirectCast(f, frmConfiguration)
                     c.chkForceTopMost.Checked = True
                     c.rbnDACUSB.Checked = True
                     c.cmbCenterPedal.SelectedIndex = MapConstants.mpcRecord
-                    Run(c, "btnCreateUser_Click", Nothing, EventArgs.Empty)
+                    Invoke(c, "btnCreateUser_Click", Nothing, EventArgs.Empty)
                     c.txtTemplatePath.Text = AppPath
-                    Run(c, "DemographicsDataView_CellClick", c.DemographicsDataView, New DataGridViewCellEventArgs(8, 0))
+                    Invoke(c, "DemographicsDataView_CellClick", c.DemographicsDataView, New DataGridViewCellEventArgs(8, 0))
                     c.btnSaveConfig.PerformClick()
                 End Sub
             Dim addUser As Action(Of Form) =
@@ -84,7 +67,7 @@ Public Class ConfigTests
                     p.txtCode.Text = "CARD" : p.btnPush.PerformClick()
                     p.btnOK.PerformClick()
                 End Sub
-            Answering(Sub() Run(main, "mnuOptions_Click", Nothing, EventArgs.Empty), options, addUser, Click("OK"), pickList)
+            Answering(Sub() Invoke(main, "mnuOptions_Click", Nothing, EventArgs.Empty), options, addUser, Click("OK"), pickList)
 
             Dim read As New SystemConfig()
             SystemConfig.ReadConfiguration(read)
@@ -98,12 +81,12 @@ Public Class ConfigTests
             Assert.True(main.TopMost)
 
             Dim saved As String = IO.File.ReadAllText(file)
-            Answering(Sub() Run(main, "mnuOptions_Click", Nothing, EventArgs.Empty),
+            Answering(Sub() Invoke(main, "mnuOptions_Click", Nothing, EventArgs.Empty),
                       Sub(f)
                           Dim c As frmConfiguration = DirectCast(f, frmConfiguration)
                           c.chkForceTopMost.Checked = False
                           c.cmbUserName.SelectedIndex = 1
-                          Run(c, "btnDeleteUser_Click", Nothing, EventArgs.Empty)
+                          Invoke(c, "btnDeleteUser_Click", Nothing, EventArgs.Empty)
                           c.btnCancelConfig.PerformClick()
                       End Sub, Click("Yes"))
             Assert.Equal(saved, IO.File.ReadAllText(file))
@@ -122,11 +105,11 @@ Public Class ConfigTests
                                DirectCast(f, frmConfigPassword).txtPassword.Text = word
                                Click("OK")(f)
                            End Sub
-        Using main As frmMain = NewMain()
-            Dim seen As List(Of String) = Answering(Sub() Run(main, "mnuOptions_Click", Nothing, EventArgs.Empty),
+        Using main As frmMain = New frmMain()
+            Dim seen As List(Of String) = Answering(Sub() Invoke(main, "mnuOptions_Click", Nothing, EventArgs.Empty),
                                                     typing("wrong"), Click("OK"), Click("Cancel"))
             Assert.Equal({"Options Locked", "Invalid Configuration Password", "Options Locked"}, seen)
-            seen = Answering(Sub() Run(main, "mnuOptions_Click", Nothing, EventArgs.Empty), typing("right"))
+            seen = Answering(Sub() Invoke(main, "mnuOptions_Click", Nothing, EventArgs.Empty), typing("right"))
             Assert.Equal({"Options Locked", "GearDictate Configuration"}, seen)
         End Using
     End Sub
@@ -136,23 +119,23 @@ Public Class ConfigTests
         Setup()
         CCurrent.MicrophoneVolume = 50
         CCurrent.SpeakerVolume = 50
-        Using main As frmMain = NewMain()
+        Using main As frmMain = New frmMain()
             Dim controlsOf As Func(Of frmControls) = Function() DirectCast(main.GetType().GetProperty("controlsForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), frmControls)
             Dim press As Action(Of Control, Integer) =
                 Sub(bar, x)
-                    Run(bar, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
-                    Run(bar, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
+                    Invoke(bar, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
+                    Invoke(bar, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
                 End Sub
 
             ' a change is heard at once; Cancel puts the saved volume back
-            Run(main, "ShowAudioControls")
+            Invoke(main, "ShowAudioControls")
             press(controlsOf().MicVolume, controlsOf().MicVolume.Width * 4 \ 5)
             Assert.Equal(80S, main.StudioControl1.RecordingVolume)
             controlsOf().btnCancel.PerformClick()
             Assert.Equal(50S, main.StudioControl1.RecordingVolume)
 
             ' Save keeps it
-            Run(main, "ShowAudioControls")
+            Invoke(main, "ShowAudioControls")
             press(controlsOf().SpeakerVolume, controlsOf().SpeakerVolume.Width \ 5)
             controlsOf().btnSave.PerformClick()
             Assert.Equal(20S, main.StudioControl1.PlayerVolume)
@@ -161,9 +144,9 @@ Public Class ConfigTests
             Assert.Equal(20S, read.CUser(0).SpeakerVolume)
 
             ' the wheel over the main window opens the volume window, whose wheel steps by 5
-            Run(main, "frmMain_MouseWheel", main, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+            Invoke(main, "frmMain_MouseWheel", main, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
             Dim volume As frmVolume = DirectCast(main.GetType().GetProperty("volumeForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), frmVolume)
-            Run(volume, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+            Invoke(volume, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
             Assert.Equal(25S, main.StudioControl1.PlayerVolume)
             Assert.Equal(25S, CCurrent.SpeakerVolume)
             volume.Close()
@@ -201,7 +184,7 @@ Public Class ConfigTests
                 Function(mask)
                     c.txtFileNaming.Text = mask
                     Dim e As New CancelEventArgs()
-                    Run(c, "txtFileNaming_Validating", c.txtFileNaming, e)
+                    Invoke(c, "txtFileNaming_Validating", c.txtFileNaming, e)
                     Return Not e.Cancel
                 End Function
             Assert.Empty(Answering(Sub() Assert.True(check("<user name>_<Report ID>-<Date (YYYYMMDD)>"))))
@@ -252,7 +235,7 @@ Public Class ConfigTests
             Assert.Equal({"Demographic Conflict"}, Answering(Sub() grid.Rows(0).Cells(7).Value = True, Click("OK")))
             Assert.False(CBool(grid.Rows(0).Cells(7).Value))
             Assert.Empty(Answering(Sub() grid.Rows(1).Cells(7).Value = True))
-            Run(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
+            Invoke(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
             Assert.False(CConfig.CUser(0).DemographicSetup(0).NumericOnly)
             Assert.True(CConfig.CUser(0).DemographicSetup(1).NumericOnly)
         End Using
@@ -264,7 +247,7 @@ Public Class ConfigTests
         CConfig.bRotateColor = True
         Using c As frmConfiguration = OpenOptions()
             Assert.True(c.chkRotateColors.Checked)
-            Run(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
+            Invoke(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.True(CConfig.bRotateColor)
     End Sub
@@ -279,14 +262,14 @@ Public Class ConfigTests
                                       End Sub
         Using c As frmConfiguration = OpenOptions()
             Assert.Equal({"Audio Format"}, Answering(Sub() c.btnSelectConvertFormat.PerformClick(), rate))
-            Run(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
+            Invoke(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.Equal(22050, CConfig.ConvertFormat.nSamplesPerSec)
 
         CConfig.ConvertFormat.wFormatTag = 0
         Using c As frmConfiguration = OpenOptions()
             Assert.Equal({"Audio Format", "Incompatible Audio Format"}, Answering(Sub() c.btnSelectConvertFormat.PerformClick(), Click("Cancel"), Click("OK")))
-            Run(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
+            Invoke(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.Equal({1S, 11025, 16S, 1S}, New Object() {CConfig.ConvertFormat.wFormatTag, CConfig.ConvertFormat.nSamplesPerSec, CConfig.ConvertFormat.wBitsPerSample, CConfig.ConvertFormat.nChannels})
     End Sub
@@ -299,10 +282,10 @@ Public Class ConfigTests
         Using c As frmConfiguration = OpenOptions()
             Dim memo As Integer = c.TemplateList.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "Memo.wav").Index
             Dim taken As New LabelEditEventArgs(memo, "Letter")
-            Assert.Equal({"Template List"}, Answering(Sub() Run(c, "TemplateList_AfterLabelEdit", c.TemplateList, taken), Click("OK")))
+            Assert.Equal({"Template List"}, Answering(Sub() Invoke(c, "TemplateList_AfterLabelEdit", c.TemplateList, taken), Click("OK")))
             Assert.True(taken.CancelEdit)
             Assert.True(File.Exists(Path.Combine(ann.UserTemplatePath, "Memo.wav")))
-            Run(c, "TemplateList_AfterLabelEdit", c.TemplateList, New LabelEditEventArgs(memo, "Note"))
+            Invoke(c, "TemplateList_AfterLabelEdit", c.TemplateList, New LabelEditEventArgs(memo, "Note"))
             Assert.True(File.Exists(Path.Combine(ann.UserTemplatePath, "Note.wav")))
             Assert.False(File.Exists(Path.Combine(ann.UserTemplatePath, "Memo.wav")))
         End Using

@@ -31,7 +31,7 @@ Public Class DeviceTests
     End Sub
 
     Private Function CallMain(ByVal name As String, ParamArray args As Object()) As Object
-        Return GetType(frmMain).GetMethod(name, Flags).Invoke(_main, args)
+        Return Invoke(_main, name, args)
     End Function
 
     ''' <summary>A private field of frmMain; a WithEvents one is a property.</summary>
@@ -44,16 +44,6 @@ Public Class DeviceTests
     Private Sub SetMember(ByVal name As String, ByVal value As Object)
         GetType(frmMain).GetField(name, Flags).SetValue(_main, value)
     End Sub
-
-    ''' <summary>Pumps the UI thread until the condition holds (at most 3 s).</summary>
-    Private Shared Function Pump(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim until As Date = Now.AddSeconds(3)
-        While Not condition() AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return condition()
-    End Function
 
     ''' <summary>Plugs in a SpeechMike of the model and lets frmMain activate it.</summary>
     Private Sub Connect(ByVal lfh As Integer)

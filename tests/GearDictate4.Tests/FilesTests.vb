@@ -22,25 +22,11 @@ Public Class FilesTests
         Return f
     End Function
 
-    Private Shared Function [Call](ByVal f As frmMain, ByVal name As String, ByVal ParamArray args As Object()) As Object
-        Dim m As MethodInfo = GetType(frmMain).GetMethods(Hidden).First(Function(x) x.Name = name AndAlso x.GetParameters.Length = args.Length)
-        Return m.Invoke(f, args)
-    End Function
-
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim until As Date = Now.AddSeconds(10)
-        While Not done() AndAlso Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Assert.True(done())
-    End Sub
-
     ''' <summary>Records about ms milliseconds (silence from the microphone stand-in).</summary>
     Private Shared Sub Record(ByVal f As frmMain, ByVal ms As Integer)
         Dim from As Integer = f.StudioControl1.Length
         f.StudioControl1.Record()
-        WaitFor(Function() f.StudioControl1.Length >= from + ms)
+        Assert.True(Pump(Function() f.StudioControl1.Length >= from + ms, 10))
         f.StudioControl1.Pause()
     End Sub
 
@@ -67,15 +53,6 @@ Public Class FilesTests
                End Function
     End Function
 
-    Private Shared Function FindButton(ByVal c As Control, ByVal text As String) As Button
-        For Each child As Control In c.Controls
-            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = text Then Return DirectCast(child, Button)
-            Dim b As Button = FindButton(child, text)
-            If b IsNot Nothing Then Return b
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function InProcess(ByVal name As String) As String
         Return AppPath & "\InProcess\ann\" & name
     End Function
@@ -84,13 +61,13 @@ Public Class FilesTests
     Public Sub D1_NewAsksAboutTheOpenDictationAndNamesTheNextByTheMask()
         Using f As frmMain = Main("<User Name>-<Report ID>-<Priority>")
             CCurrent.DemographicSetup.First(Function(d) d.ID = "SUB").DefaultValue = "42"
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             Dim first As String = f.StudioControl1.FileName
             Dim named As String = "\\InProcess\\ann\\ann-42-NP-\d+-(\d+)\.wav$"
             Assert.Matches(named, first)
             Record(f, 300)
             Answer(Click("Leave Open"))
-            [Call](f, "btnNew_Click", f, EventArgs.Empty)
+            Invoke(f, "btnNew_Click", f, EventArgs.Empty)
             Dim kept As New DictationData
             Assert.True(kept.ReadFromFile(first))
             Assert.Equal("42", kept.DefSubject)
@@ -100,7 +77,7 @@ Public Class FilesTests
 
             Dim seq As Integer = CInt(Text.RegularExpressions.Regex.Match(second, named).Groups(1).Value)
             Answer(Click("Yes"))
-            [Call](f, "mnuIncreaseJobNumber_Click", f, EventArgs.Empty)
+            Invoke(f, "mnuIncreaseJobNumber_Click", f, EventArgs.Empty)
             Assert.Equal(InProcess("ann-42-NP-1-" & (seq + 1) & ".wav"), f.StudioControl1.FileName)
             Assert.True(File.Exists(f.StudioControl1.FileName))
             Assert.False(File.Exists(second))
@@ -110,13 +87,13 @@ Public Class FilesTests
     <Fact>
     Public Sub D2_SaveAsOpenThenOpenIncompleteReopensItAtItsData()
         Using f As frmMain = Main()
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             CData.DefSubject = "77"
             CData.bPriority = True
             Record(f, 400)
             CData.AddTextNote("check the dose", 200)
             Dim saved As String = f.StudioControl1.FileName
-            [Call](f, "btnLeaveOpen_Click", f, EventArgs.Empty)
+            Invoke(f, "btnLeaveOpen_Click", f, EventArgs.Empty)
             Assert.NotEqual(saved, f.StudioControl1.FileName)
             Assert.Equal("0", CData.DefSubject)
 
@@ -127,7 +104,7 @@ Public Class FilesTests
                        FindButton(frm, "OK").PerformClick()
                        Return True
                    End Function)
-            [Call](f, "OpenDictation", False)
+            Invoke(f, "OpenDictation", False)
             Assert.Equal(saved, f.StudioControl1.FileName)
             Assert.True(f.StudioControl1.InProcess)
             Assert.InRange(f.StudioControl1.Length, 400, 700)
@@ -142,7 +119,7 @@ Public Class FilesTests
     <Fact>
     Public Sub D2_SaveAsCompletesTheDictationUnderTheChosenNameAndStartsANewOne()
         Using f As frmMain = Main()
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             CData.DefSubject = "77"
             Record(f, 400)
             Dim open As String = f.StudioControl1.FileName
@@ -153,7 +130,7 @@ Public Class FilesTests
                        FindButton(frm, "Save").PerformClick()
                        Return True
                    End Function)
-            [Call](f, "mnuSaveAs_Click", f, EventArgs.Empty)
+            Invoke(f, "mnuSaveAs_Click", f, EventArgs.Empty)
             Dim kept As New DictationData
             Assert.True(kept.ReadFromFile(InProcess("kept.wav")))
             Assert.Equal("77", kept.DefSubject)
@@ -174,18 +151,18 @@ Public Class FilesTests
             CConfig.bConvert = True
             CConfig.bOutputDemo = True
             CConfig.ConvertFormat = New WaveFormat(8000, 8)
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             CData.DefSubject = "427"
             Record(f, 400)
             Dim name As String = Path.GetFileName(f.StudioControl1.FileName)
-            [Call](f, "pbxComplete_MouseDown", f, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Invoke(f, "pbxComplete_MouseDown", f, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Dim done As String = AppPath & "\Complete\1" & name
-            WaitFor(Function() File.Exists(done) AndAlso File.Exists(Path.ChangeExtension(done, ".xml")))
+            Assert.True(Pump(Function() File.Exists(done) AndAlso File.Exists(Path.ChangeExtension(done, ".xml")), 10))
             Assert.False(File.Exists(InProcess(name)))
             Assert.True(f.StudioControl1.InProcess)
             Assert.NotEqual(InProcess(name), f.StudioControl1.FileName)
 
-            [Call](f, "OpenDictation", True, done)
+            Invoke(f, "OpenDictation", True, done)
             Assert.Equal("PCM, 8.000kHz, 8 Bit, Mono", f.lblType.Text)
             Assert.Equal("427", CData.DefSubject)
             Assert.True(CData.bComplete)
@@ -197,12 +174,12 @@ Public Class FilesTests
     Public Sub RouteDialogSendsOnTheChosenRouteAndItsCancelKeepsTheDictation()
         Using f As frmMain = Main()
             GDHelper.GetRoutes(New String() {"One", "Two"})
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             Record(f, 300)
             Dim open As String = f.StudioControl1.FileName
             Dim complete As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
             Answer(Click("Cancel"))
-            [Call](f, "pbxComplete_MouseDown", f, complete)
+            Invoke(f, "pbxComplete_MouseDown", f, complete)
             Assert.Equal(open, f.StudioControl1.FileName)
             Assert.True(f.StudioControl1.InProcess)
 
@@ -212,7 +189,7 @@ Public Class FilesTests
                        FindButton(frm, "Send").PerformClick()
                        Return True
                    End Function)
-            [Call](f, "pbxComplete_MouseDown", f, complete)
+            Invoke(f, "pbxComplete_MouseDown", f, complete)
             Assert.True(File.Exists(AppPath & "\Complete\2" & Path.GetFileName(open)))
             Assert.False(File.Exists(open))
         End Using
@@ -227,7 +204,7 @@ Public Class FilesTests
             File.WriteAllText(Path.ChangeExtension(source, ".nte"), "note")
             File.WriteAllText(Path.ChangeExtension(source, ".xml"), "<x/>")
             File.WriteAllText(CConfig.szArchive & "\ann-5-1.wav", "older")
-            [Call](f, "ConvertFailure", source, "", CShort(-1), 0)
+            Invoke(f, "ConvertFailure", source, "", CShort(-1), 0)
             Dim moved As String = Directory.GetFiles(CConfig.szArchive, "ann-5-1R*.wav").Single
             Assert.Equal(100 + 44, New FileInfo(moved).Length)
             Assert.True(File.Exists(Path.ChangeExtension(moved, ".nte")))
@@ -240,11 +217,11 @@ Public Class FilesTests
     <Fact>
     Public Sub D4_EraseMovesTheDictationToTheArchive()
         Using f As frmMain = Main()
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             Record(f, 300)
             Dim open As String = f.StudioControl1.FileName
             Answer(Click("Yes"))
-            [Call](f, "pbxComplete_MouseDown", f, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+            Invoke(f, "pbxComplete_MouseDown", f, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
             Assert.True(New FileInfo(CConfig.szArchive & "\" & Path.GetFileName(open)).Length > 11025 * 2 * 3 / 10)
             ' the next dictation takes the erased one's job number
             Assert.Equal(open, f.StudioControl1.FileName)
@@ -255,7 +232,7 @@ Public Class FilesTests
     <Fact>
     Public Sub D5_SavedTemplateInsertsAtThePosition()
         Using f As frmMain = Main()
-            [Call](f, "NewDictation")
+            Invoke(f, "NewDictation")
             Record(f, 500)
             Dim template As Integer = f.StudioControl1.Length
             Answer(Function(frm)
@@ -264,7 +241,7 @@ Public Class FilesTests
                        FindButton(frm, "OK").PerformClick()
                        Return True
                    End Function)
-            [Call](f, "SaveNormal")
+            Invoke(f, "SaveNormal")
             Assert.True(File.Exists(CCurrent.UserTemplatePath & "\letter.wav"))
             Assert.Equal(0, f.StudioControl1.Length)
 
@@ -278,7 +255,7 @@ Public Class FilesTests
                        GetType(frmPick).GetMethod("ListView1_Click", Hidden).Invoke(pick, New Object() {pick.ListView1, EventArgs.Empty})
                        Return True
                    End Function)
-            [Call](f, "InsertNormal")
+            Invoke(f, "InsertNormal")
             Assert.InRange(f.StudioControl1.Length, before + template - 2, before + template + 2)
             Assert.InRange(f.StudioControl1.Position, 100 + template - 2, 100 + template + 2)
         End Using
@@ -311,13 +288,13 @@ Public Class FilesTests
         Using f As frmMain = Main("<User ID>_<Department>_<Date (yyyymmdd)>_<Priority>.wav")
             CData.DefDept = "ICU"
             CData.bPriority = True
-            [Call](f, "GetCurrentFileName")
+            Invoke(f, "GetCurrentFileName")
             Assert.Equal(InProcess("1_ICU_" & Now.ToString("yyyyMMdd") & "_P-0-0.wav"), CurrentFile)
 
             CConfig.szFileMapping = "<User Name>-<Shoe Size>"
             CData.DefSubject = "9"
             Answer(Click("OK"))
-            [Call](f, "GetCurrentFileName")
+            Invoke(f, "GetCurrentFileName")
             Assert.Equal(InProcess("ann-9-0-0.wav"), CurrentFile)
         End Using
     End Sub

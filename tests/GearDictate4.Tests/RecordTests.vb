@@ -76,10 +76,6 @@ Public Class RecordTests
         Invoke(main, button & "_MouseUp", main, e)
     End Sub
 
-    Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
-        Return target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length).Invoke(target, args)
-    End Function
-
     ''' <summary>The main window's default instance.</summary>
     Private Shared Function MainForm() As frmMain
         Return GearDictate4.My.MyProject.Forms.frmMain

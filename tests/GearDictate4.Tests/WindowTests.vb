@@ -8,16 +8,12 @@ Public Class WindowTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    Private Shared Function Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
-        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
-    End Function
-
     Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, Flags).GetValue(target)
     End Function
 
     Private Shared Sub Click(ByVal frm As Object, ByVal handler As String)
-        Run(frm, handler, frm, EventArgs.Empty)
+        Invoke(frm, handler, frm, EventArgs.Empty)
     End Sub
 
     ''' <summary>A frmMain as Load leaves it (demo user Ann, trial running), without Load's start-up.</summary>
@@ -33,7 +29,7 @@ Public Class WindowTests
         frm.Show()
         If withDictation Then
             frm.StudioControl1.InitializeControl()
-            Run(frm, "NewDictation")
+            Invoke(frm, "NewDictation")
         End If
         Return frm
     End Function
@@ -54,15 +50,6 @@ Public Class WindowTests
         t.Start()
     End Sub
 
-    Private Shared Function FindButton(ByVal c As Control, ByVal button As String) As Button
-        For Each child As Control In c.Controls
-            If TypeOf child Is Button AndAlso (child.Name = button OrElse child.Text.Replace("&", "") = button) Then Return child
-            Dim inner As Button = FindButton(child, button)
-            If inner IsNot Nothing Then Return inner
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Sub EndTrial()
         Dim start As Long = Date.UtcNow.AddDays(-(Registration.TrialDays + 1)).Ticks
         Dim data As String = start & "|" & start
@@ -80,7 +67,7 @@ Public Class WindowTests
             EndTrial()
             Dim offered As Boolean = True
             Answer("frmRegister", "btnExit", Sub(f) offered = CType(f, frmRegister).btnContinue.Visible)
-            Run(frm, "NewDictation")
+            Invoke(frm, "NewDictation")
             Assert.False(offered)
             Assert.True(Field(frm, "IsShouldKill"))
             Assert.True(frm.IsDisposed)
@@ -106,7 +93,7 @@ Public Class WindowTests
             Assert.False(frm.NotifyIcon1.Visible)
 
             CConfig.bTopMost = True
-            Run(frm, "SetUpDefaults")
+            Invoke(frm, "SetUpDefaults")
             Assert.True(frm.TopMost)
             Assert.Equal(CConfig.ColorScheme.CurrentColorScheme(False).LowerColor, frm.BackColor)
         End Using
@@ -237,7 +224,7 @@ Public Class WindowTests
     Private Shared Function CheckForUpdate(ByVal frm As frmMain, ByVal served As String) As Boolean
         Static registered As Boolean = WebRequest.RegisterPrefix("http://downloads.example/", New VersionFile())
         VersionFile.Text = served
-        Return Run(frm, "CheckForUpdate")
+        Return Invoke(frm, "CheckForUpdate")
     End Function
 
     <Fact>
@@ -297,13 +284,13 @@ Public Class WindowTests
             Dim record As AlertConfig = CCurrent.Alerts(PromptPlayer.AlertConstants.Record)
             record.SystemTray = True
             record.PromptPath = prompt
-            Run(frm, "Alert", PromptPlayer.AlertConstants.Record, False)
+            Invoke(frm, "Alert", PromptPlayer.AlertConstants.Record, False)
             Dim osd As frmOnScreenDisplay = GearDictate4.My.MyProject.Forms.frmOnScreenDisplay
             Assert.True(osd.Visible And osd.Persist)
             Assert.Equal(record.AlertName, osd.lblTitle.Text)
             Assert.Equal(prompt, Field(Field(frm, "alertPlayer"), "_Prompt"))
 
-            Run(frm, "Alert", PromptPlayer.AlertConstants.Ready, False)
+            Invoke(frm, "Alert", PromptPlayer.AlertConstants.Ready, False)
             Assert.False(osd.Visible)
         End Using
     End Sub
