@@ -286,6 +286,13 @@ namespace Velvavan.Gear.UI
             double percentage = Convert.ToDouble(e.X) / Convert.ToDouble(Width);
             int newSetting = Convert.ToInt32(_barCount * percentage);
 
+            if (e.Button == MouseButtons.Right)
+            {
+                if (OnUserVolumeRightClick != null)
+                    OnUserVolumeRightClick(Math.Max(0, Math.Min(_barCount, newSetting)));
+                return;
+            }
+
             // Saved before the overwrite so MouseUp can restore it if the host refuses.
             _barBeforeDrag = _position;
 
