@@ -131,6 +131,10 @@ Public Class ConfigTests
             Invoke(main, "ShowAudioControls")
             press(controlsOf().MicVolume, controlsOf().MicVolume.Width * 4 \ 5)
             Assert.Equal(80S, main.StudioControl1.RecordingVolume)
+            ' a right press is no volume change
+            Invoke(controlsOf().MicVolume, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 1, 5, 0))
+            Invoke(controlsOf().MicVolume, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 1, 5, 0))
+            Assert.Equal(80S, main.StudioControl1.RecordingVolume)
             controlsOf().btnCancel.PerformClick()
             Assert.Equal(50S, main.StudioControl1.RecordingVolume)
 
