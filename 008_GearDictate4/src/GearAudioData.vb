@@ -377,8 +377,8 @@ Friend Class GearAudioData
                 gpdiRow.szBeginDateTime = .GetString(audioReader.ReadBytes(26)).TrimEnd(ControlChars.NullChar)
                 gpdiRow.szCreateDateTime = .GetString(audioReader.ReadBytes(26)).TrimEnd(ControlChars.NullChar)
                 gpdiRow.szModifiedDateTime = .GetString(audioReader.ReadBytes(28)).TrimEnd(ControlChars.NullChar)
-                gpdiRow.lLengthSeconds = CType(audioReader.ReadInt32, Integer)
-                gpdiRow.lInAuthorSeconds = CType(audioReader.ReadInt32, Integer)
+                gpdiRow.lLengthSeconds = audioReader.ReadInt32
+                gpdiRow.lInAuthorSeconds = audioReader.ReadInt32
                 gpdiRow.szAuthorID = .GetString(audioReader.ReadBytes(15)).TrimEnd(ControlChars.NullChar)
                 gpdiRow.szAuthorName = .GetString(audioReader.ReadBytes(80)).TrimEnd(ControlChars.NullChar)
                 gpdiRow.szWorkType = .GetString(audioReader.ReadBytes(15)).TrimEnd(ControlChars.NullChar)
@@ -392,10 +392,10 @@ Friend Class GearAudioData
                 gpdiRow.szUID3 = .GetString(audioReader.ReadBytes(15)).TrimEnd(ControlChars.NullChar)
                 gpdiRow.szUID4 = .GetString(audioReader.ReadBytes(15)).TrimEnd(ControlChars.NullChar)
                 gpdiRow.szUID5 = .GetString(audioReader.ReadBytes(15)).TrimEnd(ControlChars.NullChar)
-                gpdiRow.bPriority = CType(audioReader.ReadBoolean, Boolean)
-                gpdiRow.bCompleted = CType(audioReader.ReadBoolean, Boolean)
-                gpdiRow.bArchived = CType(audioReader.ReadBoolean, Boolean)
-                gpdiRow.bConverted = CType(audioReader.ReadBoolean, Boolean)
+                gpdiRow.bPriority = audioReader.ReadBoolean
+                gpdiRow.bCompleted = audioReader.ReadBoolean
+                gpdiRow.bArchived = audioReader.ReadBoolean
+                gpdiRow.bConverted = audioReader.ReadBoolean
                 ' set the position back to the beginning of the GPDI chunk data
                 audioReader.BaseStream.Position -= 417
             End With
