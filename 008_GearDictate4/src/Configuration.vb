@@ -134,8 +134,7 @@ Module Configuration
                 Directory.CreateDirectory(value)
             End If
         Catch ex As Exception
-            Dim sOutage As String = "CreateDirectorySafe: " & ex.Message
-            ApplicationTrace.ToLogandDisplay(sOutage)
+            ApplicationTrace.ToLogandDisplay("CreateDirectorySafe: " & ex.Message)
         End Try
     End Function
 

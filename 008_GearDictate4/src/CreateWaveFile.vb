@@ -62,8 +62,7 @@ Friend Class CreateWaveFile
                     w.Write("c"c)
                     w.Write("t"c)
                     w.Write(Convert.ToUInt32(4))
-                    Dim ll As Double = 0.0
-                    w.Write(Convert.ToUInt32(ll))
+                    w.Write(Convert.ToUInt32(0))
 
                     w.Write("d"c)           '22 subchunk2ID
                     w.Write("a"c)           '23
