@@ -63,14 +63,14 @@ Public Class WaveFormat
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         ' Nothing or any non-WaveFormat compares unequal. Otherwise all seven fields must match.
         If Not (TypeOf obj Is WaveFormat) Then Return False
-        Dim foo As WaveFormat = DirectCast(obj, WaveFormat)
-        Return (wFormatTag = foo.wFormatTag) And _
-                (nChannels = foo.nChannels) And _
-                (nSamplesPerSec = foo.nSamplesPerSec) And _
-                (nAvgBytesPerSec = foo.nAvgBytesPerSec) And _
-                (nBlockAlign = foo.nBlockAlign) And _
-                (wBitsPerSample = foo.wBitsPerSample) And _
-                (cbSize = foo.cbSize)
+        Dim other As WaveFormat = DirectCast(obj, WaveFormat)
+        Return (wFormatTag = other.wFormatTag) And _
+                (nChannels = other.nChannels) And _
+                (nSamplesPerSec = other.nSamplesPerSec) And _
+                (nAvgBytesPerSec = other.nAvgBytesPerSec) And _
+                (nBlockAlign = other.nBlockAlign) And _
+                (wBitsPerSample = other.wBitsPerSample) And _
+                (cbSize = other.cbSize)
     End Function
 
     ''' <summary>Copy the current values from the current WaveFormat object</summary>
