@@ -44,7 +44,7 @@ Public Class TitleStripEx
 	End Sub
 
 	' Provides a top-line shadow by handling the Paint event
-	Private Sub ToolStripEx_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+	Private Sub TitleStripEx_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
 		Dim owner As Control = CType(sender, Control)
 
 		' Draw line at the top of the ToolStrip
