@@ -63,9 +63,9 @@ Public Class KBHook
                 PostMessage(_hWnd, WMBCEnd, IntPtr.Zero, IntPtr.Zero)
             End If
             _scan.Length = 0
-        ElseIf (vkCode >= &H30 AndAlso vkCode <= &H39) OrElse (vkCode >= &H41 AndAlso vkCode <= &H5A) Then
+        ElseIf (vkCode >= Keys.D0 AndAlso vkCode <= Keys.D9) OrElse (vkCode >= Keys.A AndAlso vkCode <= Keys.Z) Then
             _scan.Append(ChrW(vkCode))
-        ElseIf vkCode <> &H10 AndAlso vkCode <> &HA0 AndAlso vkCode <> &HA1 Then
+        ElseIf vkCode <> Keys.ShiftKey AndAlso vkCode <> Keys.LShiftKey AndAlso vkCode <> Keys.RShiftKey Then
             ' Any other key but Shift ends the run.
             _scan.Length = 0
         End If
