@@ -379,7 +379,7 @@ Partial Public Class frmMain
             StudioControl1.Refresh()
 
             If IsSilenceDetected And IsVarEnabled Then
-                DoMappedFunction(2)
+                DoMappedFunction(MapConstants.mpcRecord)
             End If
         End If
     End Sub
@@ -583,25 +583,25 @@ Partial Public Class frmMain
             Try
                 ' Function 9 is handled even while a dialog is displayed. It closes the transfer
                 ' form when visible, and otherwise acts as New / Complete.
-                If mapFunc = 9 Then
+                If mapFunc = MapConstants.mpcDefRoute Then
                     Boundry = 1
                     If frmTransfer.Visible Then
                         frmTransfer.Close()
                     Else
-                        DoMappedFunction(14)
+                        DoMappedFunction(MapConstants.mpcNext)
                     End If
 
                 ElseIf Not IsDialogDisplay Then
 
                     Select Case mapFunc
-                        Case 0 'Pause
+                        Case MapConstants.mpcPause 'Pause
                             If Not StudioControl1.RecordPause Then 'first check if paused so we can resume recording
                                 SetPanelImage(pbxPause, True)
                                 StudioControl1.Pause()
                                 SetPanelImage(pbxPause, False)
                             End If
 
-                        Case 1 'Play
+                        Case MapConstants.mpcPlay 'Play
                             ResetPanelControls()
                             SetPanelImage(pbxPlay, True)
                             pbxPlay.Enabled = False
@@ -609,7 +609,7 @@ Partial Public Class frmMain
 
                             Exit Sub
 
-                        Case 2 'Record
+                        Case MapConstants.mpcRecord 'Record
                             If Not StudioControl1.InProcess Then Exit Sub
 
                             If Not StudioControl1.RecordResume Then
@@ -618,15 +618,15 @@ Partial Public Class frmMain
                                 StudioControl1.Record()
                             End If
 
-                        Case 3 'Rewind
+                        Case MapConstants.mpcRewind 'Rewind
                             SetPanelImage(pbxRewind, True)
                             StudioControl1.Rewind()
 
-                        Case 4 'Fast forward
+                        Case MapConstants.mpcFF 'Fast forward
                             SetPanelImage(pbxForward, True)
                             StudioControl1.FF()
 
-                        Case 5 'Insert
+                        Case MapConstants.mpcToggle 'Insert
                             ' Insert mode toggles only for an open dictation that is in neither
                             ' append nor protected mode.
                             If Not (StudioControl1.InProcess And _
@@ -634,7 +634,7 @@ Partial Public Class frmMain
                             CCurrent.ProtectedMode)) Then Exit Sub
                             StudioControl1.RecordModeToggle()
 
-                        Case 6 'Define
+                        Case MapConstants.mpcInsertTemplate 'Define
                             If frmTransfer.Visible Then Exit Sub
 
                             If StudioControl1.InProcess() Then
@@ -645,7 +645,7 @@ Partial Public Class frmMain
                                 InsertNormal()
                             End If
 
-                        Case 7 'Dictation note
+                        Case MapConstants.mpcInsertNote 'Dictation note
                             If Not Application.OpenForms.OfType(Of frmPick).Any And Not frmTransfer.Visible Then
                                 ' The playback is paused before the note opens only when not in
                                 ' record mode.
@@ -658,7 +658,7 @@ Partial Public Class frmMain
                                 ShowTextNote(StudioControl1.CurrentWavePosition, -1, False)
                             End If
 
-                        Case 10 'File prompt
+                        Case MapConstants.mpcSave 'File prompt
                             StudioControl1.Pause()
 
                             If StudioControl1.InProcess Then
@@ -668,20 +668,20 @@ Partial Public Class frmMain
                                 End If
                             End If
 
-                        Case 11 'Rewind to start
+                        Case MapConstants.mpcHome 'Rewind to start
                             SetPanelImage(pbxRewind, True)
                             StudioControl1.Home()
                             SetPanelImage(pbxRewind, False)
 
-                        Case 12 'Forward to end
+                        Case MapConstants.mpcEnd 'Forward to end
                             SetPanelImage(pbxForward, True)
                             StudioControl1.ToEnd()
                             SetPanelImage(pbxForward, False)
 
-                        Case 13 'Priority
+                        Case MapConstants.mpcPriority 'Priority
                             btnPriority.PerformClick()
 
-                        Case 14 'New / Complete
+                        Case MapConstants.mpcNext 'New / Complete
                             SetPanelImage(pbxComplete, True)
 
                             StudioControl1.Pause()
@@ -735,7 +735,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub _dirrecCtl_FfButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.FfButtonDown
-        DoHardwareFunction(4, True)
+        DoHardwareFunction(MapConstants.mpcFF, True)
     End Sub
 
     Private Sub _dirrecCtl_FfButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.FfButtonUp
@@ -743,7 +743,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub _dirrecCtl_IndexButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.IndexButtonDown
-        DoHardwareFunction(9, True)
+        DoHardwareFunction(MapConstants.mpcDefRoute, True)
     End Sub
 
     Private Sub _dirrecCtl_IndexButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.IndexButtonUp
@@ -751,67 +751,67 @@ Partial Public Class frmMain
 
 
     Private Sub _dirrecCtl_InsertButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.InsertButtonDown
-        DoHardwareFunction(5, True)
+        DoHardwareFunction(MapConstants.mpcToggle, True)
     End Sub
 
     Private Sub _dirrecCtl_InsertButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.InsertButtonUp
     End Sub
 
     Private Sub _dirrecCtl_NewButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.NewButtonDown
-        DoHardwareFunction(14, True)
+        DoHardwareFunction(MapConstants.mpcNext, True)
     End Sub
 
     Private Sub _dirrecCtl_NewButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.NewButtonUp
         ' Releasing most buttons maps to function 0 (pause). Only fast-forward release has a
         ' configurable mapping, and index, insert and priority releases do nothing.
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
     End Sub
 
     Private Sub _dirrecCtl_PlayButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.PlayButtonDown
-        DoHardwareFunction(1, True)
+        DoHardwareFunction(MapConstants.mpcPlay, True)
     End Sub
 
     Private Sub _dirrecCtl_PlayButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.PlayButtonUp
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
     End Sub
 
     Private Sub _dirrecCtl_PriorityButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.PriorityButtonDown
-        DoHardwareFunction(13, True)
+        DoHardwareFunction(MapConstants.mpcPriority, True)
     End Sub
 
     Private Sub _dirrecCtl_PriorityButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.PriorityButtonUp
     End Sub
 
     Private Sub _dirrecCtl_RecButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.RecButtonDown
-        DoHardwareFunction(2, True)
+        DoHardwareFunction(MapConstants.mpcRecord, True)
     End Sub
 
     Private Sub _dirrecCtl_RecButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.RecButtonUp
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
     End Sub
 
     Private Sub _dirrecCtl_RevButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.RevButtonDown
-        DoHardwareFunction(3, True)
+        DoHardwareFunction(MapConstants.mpcRewind, True)
     End Sub
 
     Private Sub _dirrecCtl_RevButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.RevButtonUp
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
     End Sub
 
     Private Sub _dirrecCtl_RewButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.RewButtonDown
-        DoHardwareFunction(3, True)
+        DoHardwareFunction(MapConstants.mpcRewind, True)
     End Sub
 
     Private Sub _dirrecCtl_RewButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.RewButtonUp
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
     End Sub
 
     Private Sub _dirrecCtl_StopButtonDown(ByVal DeviceID As Integer) Handles _dirrecCtl.StopButtonDown
-        DoHardwareFunction(0, True)
+        DoHardwareFunction(MapConstants.mpcPause, True)
     End Sub
 
     Private Sub _dirrecCtl_StopButtonUp(ByVal DeviceID As Integer) Handles _dirrecCtl.StopButtonUp
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
     End Sub
 
 #End Region

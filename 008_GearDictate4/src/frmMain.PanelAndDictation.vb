@@ -415,7 +415,7 @@ Partial Public Class frmMain
                 ' Recording starts on its own only when silence detection, auto record and
                 ' formFinished are all set.
                 If IsSilenceDetected And IsVarEnabled And formFinished Then
-                    DoMappedFunction(2)
+                    DoMappedFunction(MapConstants.mpcRecord)
                 End If
             Else
                 IsShouldKill = True

@@ -194,7 +194,7 @@ Partial Public Class frmMain
                 If myProductID = 2330 Then
                     DoHardwareFunction(Definitions.CConfig.FPMap.Special)
                 ElseIf CConfig.iMicType = 2 Then
-                    DoHardwareFunction(14)
+                    DoHardwareFunction(MapConstants.mpcNext)
                 Else
                     DoHardwareFunction(CConfig.SPMap.EOLButton)
                 End If
@@ -212,7 +212,7 @@ Partial Public Class frmMain
                 ElseIf myProductID = 6212 Or myProductID = 6220 Then
                     DoHardwareFunction(CConfig.FPMap.Center)
                 ElseIf CConfig.iMicType = 2 Then
-                    DoHardwareFunction(4)
+                    DoHardwareFunction(MapConstants.mpcFF)
                 Else
                     DoHardwareFunction(CConfig.SPMap.FFButton)
                 End If
@@ -224,7 +224,7 @@ Partial Public Class frmMain
                 ElseIf CConfig.iMicType = 2 Then
                     ' For iMicType 2 the backward release calls function 0, the same call the stop
                     ' button and a disconnect make.
-                    DoHardwareFunction(0, False)
+                    DoHardwareFunction(MapConstants.mpcPause, False)
                 Else
                     DoHardwareFunction(CConfig.SPMap.FFButtonUp, False)
                 End If
@@ -234,7 +234,7 @@ Partial Public Class frmMain
                 ElseIf myProductID = 6212 Or myProductID = 6220 Then
                     DoHardwareFunction(CConfig.FPMap.Left)
                 ElseIf CConfig.iMicType = 2 Or CConfig.iMicType = 4 Then
-                    DoHardwareFunction(3)
+                    DoHardwareFunction(MapConstants.mpcRewind)
                 Else
                     DoHardwareFunction(CConfig.SPMap.RewindButton)
                 End If
@@ -264,7 +264,7 @@ Partial Public Class frmMain
                 DoHardwareFunction(CConfig.SPMap.SMFunc4ButtonUp, False)
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_INSERT_DN
                 If CConfig.iMicType = 2 Then
-                    DoHardwareFunction(5)
+                    DoHardwareFunction(MapConstants.mpcToggle)
                 Else
                     DoHardwareFunction(CConfig.SPMap.InsertButton)
                 End If
@@ -302,7 +302,7 @@ Partial Public Class frmMain
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_SCAN_FORWARD_DN
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_REC_DN
                 If CConfig.iMicType = 2 Then
-                    DoHardwareFunction(2)
+                    DoHardwareFunction(MapConstants.mpcRecord)
                 Else
                     DoHardwareFunction(CConfig.SPMap.RecButton)
                 End If
@@ -314,7 +314,7 @@ Partial Public Class frmMain
             ' 6220 products.
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_STOP_DN
                 If myProductID <> 2330 And myProductID <> 6212 And myProductID <> 6220 And (CConfig.iMicType = 2 Or CConfig.iMicType = 4) Then
-                    DoHardwareFunction(0, False)
+                    DoHardwareFunction(MapConstants.mpcPause, False)
                 End If
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_STOP_UP
             ' iMicType 3 ignores the hook events.
@@ -359,7 +359,7 @@ Partial Public Class frmMain
         Dim msg As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(msg)
         ' Function 0 runs on every disconnect, even when the message box is suppressed.
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
         If IsInSMDisconnectionMessage = False Then
             IsInSMDisconnectionMessage = True
             MessageBox.Show(msg, "NA", MessageBoxButtons.OK, MessageBoxIcon.Error)
