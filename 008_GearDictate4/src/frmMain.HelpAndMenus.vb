@@ -743,7 +743,7 @@ Partial Public Class frmMain
         ' Runs after both OK and Cancel.
         GDHelper.ResetDaemon()
 
-        If CConfig.iMicType >= 1 Or CConfig.iFootPedalType = 6 Or CConfig.iFootPedalType = 7 Then ActivateSpeechMike()    'Lec-163
+        If CConfig.iMicType >= 1 Or CConfig.iFootPedalType = 6 Or CConfig.iFootPedalType = 7 Then ActivateSpeechMike()
         'Enable OR disable the keyboard hook
         If CConfig.bHooked AndAlso _keyhook Is Nothing Then
             If CConfig.bAudit Then

@@ -432,14 +432,10 @@ Partial Public Class frmMain
         Using open As New frmOpenFile
             If bCompleted Then
                 open.RootDirectory = CConfig.szArchive
-                'begin #4,5
             Else
                 open.RootDirectory = AppPath & "\InProcess"
             End If
-            'end #4,5
-            'begin #5
             open.IncludeMP3 = bCompleted
-            'end #5
             open.TopMost = CConfig.bTopMost
             If open.ShowDialog = Windows.Forms.DialogResult.OK Then
                 sFile = open.SelectedFile
@@ -636,7 +632,6 @@ Partial Public Class frmMain
         Return True
     End Function
 
-    'begin #6 changes
     Private Function SaveIncomplete(Optional ByVal bNoPrompt As Boolean = False) As Boolean
         ' The name is captured before closing because it is needed afterwards to delete or reopen
         ' the files.
@@ -689,7 +684,6 @@ Partial Public Class frmMain
         ScanIncomplete("")
         Return True
     End Function
-    'end #6 changes
 
 #End Region
 
