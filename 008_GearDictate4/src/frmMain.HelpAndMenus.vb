@@ -661,7 +661,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOptions.Click
-        Dim tmp As String
         StudioControl1.Pause()
         IsDialogDisplay = True
 
@@ -726,8 +725,7 @@ Partial Public Class frmMain
                 SaveDefaultConfiguration()
 
                 If CConfig.bAudit Then
-                    tmp = "Configuration Changed by " & CCurrent.UserName & ". Scanning with New Configuration"
-                    ApplicationTrace.ToLog(tmp)
+                    ApplicationTrace.ToLog("Configuration Changed by " & CCurrent.UserName & ". Scanning with New Configuration")
                 End If
                 Configuration.CreateDefFolders() 'For New Users or if Anything Changed
                 If StudioControl1.InProcess Then
@@ -747,14 +745,12 @@ Partial Public Class frmMain
         'Enable OR disable the keyboard hook
         If CConfig.bHooked AndAlso _keyhook Is Nothing Then
             If CConfig.bAudit Then
-                tmp = "Setting the Keyboard Hook"
-                ApplicationTrace.ToLog(tmp)
+                ApplicationTrace.ToLog("Setting the Keyboard Hook")
             End If
             _keyhook = New KBHook(Me.Handle.ToInt32) 'a keyboard hook is more direct and will be handled first
         ElseIf Not CConfig.bHooked AndAlso _keyhook IsNot Nothing Then
             If CConfig.bAudit Then
-                tmp = "Removing the Keyboard Hook"
-                ApplicationTrace.ToLog(tmp)
+                ApplicationTrace.ToLog("Removing the Keyboard Hook")
             End If
             _keyhook.Dispose()
             _keyhook = Nothing

@@ -426,9 +426,7 @@ Partial Public Class frmMain
                     ' across ticks, Pause is called again and the stopwatch starts over.
                     If lblActivity.Text = "Paused Recording" Then
                         If pausedTime.IsRunning Then
-                            Dim elapsTime As Double = pausedTime.Elapsed.TotalSeconds
-
-                            If elapsTime >= 1 Then
+                            If pausedTime.Elapsed.TotalSeconds >= 1 Then
                                 pausedTime.Reset()
                                 StudioControl1.Pause()
                             End If

@@ -362,8 +362,7 @@ Partial Public Class frmMain
         If Not CheckFreeSpace() Then _
             MessageBox.Show("Available Drive Space for Dictation is low", "Drive Space Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-        Dim sVal As String = AppPath & "\InProcess\" & CCurrent.UserName
-        CreateDirectorySafe(sVal)
+        CreateDirectorySafe(AppPath & "\InProcess\" & CCurrent.UserName)
         ResetPanelControls()
 
         UpdateUIElements()
@@ -538,7 +537,6 @@ Partial Public Class frmMain
                                        ByVal bCompleted As Boolean, ByVal bArchived As Boolean, ByVal bConverted As Boolean, _
                                        Optional ByVal bTemplate As Boolean = False) As Boolean
 
-        Dim i As Integer = 0
         'get actual file properties for metadata
         Try
             With CData

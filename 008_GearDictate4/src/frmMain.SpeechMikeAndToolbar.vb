@@ -47,8 +47,7 @@ Partial Public Class frmMain
                         _SMDeviceActive = True
 
                         'I had to change all of these constants as I could not figure out what is wrong! (temp work-around). See above.
-                        Dim msg As String = String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", spmdev.DeviceTypeName, spmdev.LFHNumber, spmdev.FirmwareVersion)
-                        ApplicationTrace.ToLog(msg)
+                        ApplicationTrace.ToLog(String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", spmdev.DeviceTypeName, spmdev.LFHNumber, spmdev.FirmwareVersion))
 
                         ' LFH numbers are grouped by iMicType 1 to 5. A new model number must go
                         ' into exactly one group, or that model will never be picked.
@@ -88,8 +87,7 @@ Partial Public Class frmMain
                     End If
 
                 Catch Ex As Exception
-                    Dim msg As String = "Change Display State Error: " + Ex.Message
-                    ApplicationTrace.ToLog(msg)
+                    ApplicationTrace.ToLog("Change Display State Error: " + Ex.Message)
                 End Try
             Else
                 'no device connected
@@ -97,8 +95,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            Dim msg As String = "Error Activating Speechmike™: " + ex.ToString
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("Error Activating Speechmike™: " + ex.ToString)
         End Try
     End Sub
 
@@ -114,8 +111,7 @@ Partial Public Class frmMain
                         _spmikeControl.DisplayState(_currentSPDevID, SpMikeCtrl.spmDisplayState.DS_STOP)
                     End If
                 Catch ex As Exception
-                    Dim msg As String = "Change Display State Error: " + ex.Message
-                    ApplicationTrace.ToLog(msg)
+                    ApplicationTrace.ToLog("Change Display State Error: " + ex.Message)
                 End Try
                 _spmikeControl.Deactivate()
                 _spmikeControl.Deinitialize()
@@ -125,8 +121,7 @@ Partial Public Class frmMain
                 _spmikeControl = Nothing
             End If
         Catch ex As Exception
-            Dim msg As String = "DeActivate SpeechMike™ Error: " + ex.Message
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("DeActivate SpeechMike™ Error: " + ex.Message)
         End Try
     End Sub
 
@@ -160,8 +155,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch Ex As Exception
-            Dim msg As String = "Set SM Device State Error: " + Ex.Message
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("Set SM Device State Error: " + Ex.Message)
         End Try
     End Sub
 
