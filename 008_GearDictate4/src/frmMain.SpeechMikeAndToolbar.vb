@@ -571,7 +571,7 @@ Partial Public Class frmMain
         NotifyIcon1.Visible = True
     End Sub
 
-    Private Sub PauseAudio(ByVal sender As Object, ByVal e As System.EventArgs) Handles titleStrip.Click, toolStrip.Click
+    Private Sub ResetIdleOnStripClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles titleStrip.Click, toolStrip.Click
         ResetIdleTime()
     End Sub
 
