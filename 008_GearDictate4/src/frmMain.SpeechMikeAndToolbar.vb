@@ -47,8 +47,7 @@ Partial Public Class frmMain
                         _SMDeviceActive = True
 
                         'I had to change all of these constants as I could not figure out what is wrong! (temp work-around). See above.
-                        Dim msg As String = String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", spmdev.DeviceTypeName, spmdev.LFHNumber, spmdev.FirmwareVersion)
-                        ApplicationTrace.ToLog(msg)
+                        ApplicationTrace.ToLog(String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", spmdev.DeviceTypeName, spmdev.LFHNumber, spmdev.FirmwareVersion))
 
                         ' LFH numbers are grouped by iMicType 1 to 5. A new model number must go
                         ' into exactly one group, or that model will never be picked.
@@ -88,8 +87,7 @@ Partial Public Class frmMain
                     End If
 
                 Catch Ex As Exception
-                    Dim msg As String = "Change Display State Error: " + Ex.Message
-                    ApplicationTrace.ToLog(msg)
+                    ApplicationTrace.ToLog("Change Display State Error: " + Ex.Message)
                 End Try
             Else
                 'no device connected
@@ -97,8 +95,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            Dim msg As String = "Error Activating Speechmike™: " + ex.ToString
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("Error Activating Speechmike™: " + ex.ToString)
         End Try
     End Sub
 
@@ -114,8 +111,7 @@ Partial Public Class frmMain
                         _spmikeControl.DisplayState(_currentSPDevID, SpMikeCtrl.spmDisplayState.DS_STOP)
                     End If
                 Catch ex As Exception
-                    Dim msg As String = "Change Display State Error: " + ex.Message
-                    ApplicationTrace.ToLog(msg)
+                    ApplicationTrace.ToLog("Change Display State Error: " + ex.Message)
                 End Try
                 _spmikeControl.Deactivate()
                 _spmikeControl.Deinitialize()
@@ -125,8 +121,7 @@ Partial Public Class frmMain
                 _spmikeControl = Nothing
             End If
         Catch ex As Exception
-            Dim msg As String = "DeActivate SpeechMike™ Error: " + ex.Message
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("DeActivate SpeechMike™ Error: " + ex.Message)
         End Try
     End Sub
 
@@ -160,8 +155,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch Ex As Exception
-            Dim msg As String = "Set SM Device State Error: " + Ex.Message
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("Set SM Device State Error: " + Ex.Message)
         End Try
     End Sub
 
@@ -194,7 +188,7 @@ Partial Public Class frmMain
                 If myProductID = 2330 Then
                     DoHardwareFunction(Definitions.CConfig.FPMap.Special)
                 ElseIf CConfig.iMicType = 2 Then
-                    DoHardwareFunction(14)
+                    DoHardwareFunction(MapConstants.mpcNext)
                 Else
                     DoHardwareFunction(CConfig.SPMap.EOLButton)
                 End If
@@ -212,7 +206,7 @@ Partial Public Class frmMain
                 ElseIf myProductID = 6212 Or myProductID = 6220 Then
                     DoHardwareFunction(CConfig.FPMap.Center)
                 ElseIf CConfig.iMicType = 2 Then
-                    DoHardwareFunction(4)
+                    DoHardwareFunction(MapConstants.mpcFF)
                 Else
                     DoHardwareFunction(CConfig.SPMap.FFButton)
                 End If
@@ -224,7 +218,7 @@ Partial Public Class frmMain
                 ElseIf CConfig.iMicType = 2 Then
                     ' For iMicType 2 the backward release calls function 0, the same call the stop
                     ' button and a disconnect make.
-                    DoHardwareFunction(0, False)
+                    DoHardwareFunction(MapConstants.mpcPause, False)
                 Else
                     DoHardwareFunction(CConfig.SPMap.FFButtonUp, False)
                 End If
@@ -234,7 +228,7 @@ Partial Public Class frmMain
                 ElseIf myProductID = 6212 Or myProductID = 6220 Then
                     DoHardwareFunction(CConfig.FPMap.Left)
                 ElseIf CConfig.iMicType = 2 Or CConfig.iMicType = 4 Then
-                    DoHardwareFunction(3)
+                    DoHardwareFunction(MapConstants.mpcRewind)
                 Else
                     DoHardwareFunction(CConfig.SPMap.RewindButton)
                 End If
@@ -264,7 +258,7 @@ Partial Public Class frmMain
                 DoHardwareFunction(CConfig.SPMap.SMFunc4ButtonUp, False)
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_INSERT_DN
                 If CConfig.iMicType = 2 Then
-                    DoHardwareFunction(5)
+                    DoHardwareFunction(MapConstants.mpcToggle)
                 Else
                     DoHardwareFunction(CConfig.SPMap.InsertButton)
                 End If
@@ -302,7 +296,7 @@ Partial Public Class frmMain
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_SCAN_FORWARD_DN
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_REC_DN
                 If CConfig.iMicType = 2 Then
-                    DoHardwareFunction(2)
+                    DoHardwareFunction(MapConstants.mpcRecord)
                 Else
                     DoHardwareFunction(CConfig.SPMap.RecButton)
                 End If
@@ -314,7 +308,7 @@ Partial Public Class frmMain
             ' 6220 products.
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_STOP_DN
                 If myProductID <> 2330 And myProductID <> 6212 And myProductID <> 6220 And (CConfig.iMicType = 2 Or CConfig.iMicType = 4) Then
-                    DoHardwareFunction(0, False)
+                    DoHardwareFunction(MapConstants.mpcPause, False)
                 End If
             Case SpMikeCtrl.spmControlDeviceEvent.SPMCDE_STOP_UP
             ' iMicType 3 ignores the hook events.
@@ -359,7 +353,7 @@ Partial Public Class frmMain
         Dim msg As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(msg)
         ' Function 0 runs on every disconnect, even when the message box is suppressed.
-        DoHardwareFunction(0, False)
+        DoHardwareFunction(MapConstants.mpcPause, False)
         If IsInSMDisconnectionMessage = False Then
             IsInSMDisconnectionMessage = True
             MessageBox.Show(msg, "NA", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -577,7 +571,7 @@ Partial Public Class frmMain
         NotifyIcon1.Visible = True
     End Sub
 
-    Private Sub PauseAudio(ByVal sender As Object, ByVal e As System.EventArgs) Handles titleStrip.Click, toolStrip.Click
+    Private Sub ResetIdleOnStripClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles titleStrip.Click, toolStrip.Click
         ResetIdleTime()
     End Sub
 
