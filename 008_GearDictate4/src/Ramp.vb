@@ -136,8 +136,8 @@ Public Class Ramp
 		' The triangle runs from the bottom-left up to (x, y) and straight down. x is measured
 		' from 0, not cool.Left. For example, a 200x40 control at 0.25 gives x = 50 and y = Bottom
 		' - 10.
-		Dim x = (CSng(cool.Width * _position))
-		Dim y = (cool.Bottom - (CSng(cool.Height * _position)))
+		Dim x = cool.Width * _position
+		Dim y = cool.Bottom - cool.Height * _position
 		bottom = cool.Bottom - 1
 		rampFigure.AddLine(New PointF(cool.Left, bottom), New PointF(x, y))
 		rampFigure.AddLine(New PointF(x, y), New PointF(x, bottom))

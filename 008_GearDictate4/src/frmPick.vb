@@ -70,7 +70,7 @@ Public Class frmPick
             ' procedure, so the form can be dragged by its title bar; double clicks are skipped.
             Me.titleStrip.Capture = False
             Dim msg As System.Windows.Forms.Message = _
-                 System.Windows.Forms.Message.Create(Me.Handle, &HA1, CType(New System.IntPtr(2), System.IntPtr), System.IntPtr.Zero)
+                 System.Windows.Forms.Message.Create(Me.Handle, &HA1, New System.IntPtr(2), System.IntPtr.Zero)
             MyBase.DefWndProc(msg)
         End If
     End Sub
