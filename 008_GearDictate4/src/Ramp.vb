@@ -130,18 +130,17 @@ Public Class Ramp
 	End Function
 	Private Function RampPath(bounds As Rectangle) As GraphicsPath
 		Dim bottom As Single
-		Dim cool As Rectangle = bounds
 		Dim rampFigure = New System.Drawing.Drawing2D.GraphicsPath()
 		rampFigure.StartFigure()
 		' The triangle runs from the bottom-left up to (x, y) and straight down. x is measured
-		' from 0, not cool.Left. For example, a 200x40 control at 0.25 gives x = 50 and y = Bottom
+		' from 0, not bounds.Left. For example, a 200x40 control at 0.25 gives x = 50 and y = Bottom
 		' - 10.
-		Dim x = cool.Width * _position
-		Dim y = cool.Bottom - cool.Height * _position
-		bottom = cool.Bottom - 1
-		rampFigure.AddLine(New PointF(cool.Left, bottom), New PointF(x, y))
+		Dim x = bounds.Width * _position
+		Dim y = bounds.Bottom - bounds.Height * _position
+		bottom = bounds.Bottom - 1
+		rampFigure.AddLine(New PointF(bounds.Left, bottom), New PointF(x, y))
 		rampFigure.AddLine(New PointF(x, y), New PointF(x, bottom))
-		rampFigure.AddLine(New PointF(x, bottom), New PointF(cool.Left, bottom))
+		rampFigure.AddLine(New PointF(x, bottom), New PointF(bounds.Left, bottom))
 		rampFigure.CloseFigure()
 		Return rampFigure
 	End Function
