@@ -519,26 +519,26 @@ Public Class frmAudioNote
 
         ' Codes not listed are ignored.
         Select Case iMM
-            Case 12
+            Case MapConstants.mpcEnd
                 ToEnd()
-            Case 4
+            Case MapConstants.mpcFF
                 SetPanelImage(pbxForwardNote, True)
                 Forward()
-            Case 11
+            Case MapConstants.mpcHome
                 Home()
-            Case 14
+            Case MapConstants.mpcNext
                 cmdSave.PerformClick()
-            Case 0
+            Case MapConstants.mpcPause
                 SetPanelImage(pbxPause, True)
                 StopNoteAudio(True)
                 SetPanelImage(pbxPause, False)
-            Case 1
+            Case MapConstants.mpcPlay
                 SetPanelImage(pbxPlay, True)
                 Play()
-            Case 2
+            Case MapConstants.mpcRecord
                 SetPanelImage(pbxRecord, True)
                 Record()
-            Case 3
+            Case MapConstants.mpcRewind
                 SetPanelImage(pbxRewindNote, True)
                 Rewind()
         End Select
