@@ -275,8 +275,7 @@ Public Class frmAudioNote
         If My.Computer.FileSystem.FileExists(NoteFile) Then
             My.Computer.FileSystem.DeleteFile(NoteFile)
             If CConfig.bAudit Then
-                Dim sMsg As String = "Removing Audio note: " & NoteFile
-                ApplicationTrace.ToLog(sMsg)
+                ApplicationTrace.ToLog("Removing Audio note: " & NoteFile)
             End If
         End If
 
@@ -300,8 +299,7 @@ Public Class frmAudioNote
                     My.Computer.FileSystem.CurrentDirectory = AppPath
 
                     If CConfig.bAudit Then
-                        Dim sMsg As String = "Saving/Overwriting Audio Note: " & .FileName
-                        ApplicationTrace.ToLog(sMsg)
+                        ApplicationTrace.ToLog("Saving/Overwriting Audio Note: " & .FileName)
                     End If
 
                     ' Clearing the name keeps the closing prompt from offering to save again.

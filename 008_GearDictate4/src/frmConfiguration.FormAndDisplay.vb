@@ -298,14 +298,12 @@ Partial Public Class frmConfiguration
                     cmbUserName.SelectedIndex = cmbUserName.Items.Count - 1
 
                     'Log a successful addition
-                    Dim AppINI As String = String.Concat("User (", frmAddUser.NewUser.UserID.ToString, ") ", frmAddUser.NewUser.UserName, " copied successfully")
-                    ApplicationTrace.ToLogandDisplay(AppINI)
+                    ApplicationTrace.ToLogandDisplay(String.Concat("User (", frmAddUser.NewUser.UserID.ToString, ") ", frmAddUser.NewUser.UserName, " copied successfully"))
                 End If
             End Using
         Catch ex As Exception
             ' Errors are logged and not rethrown, so the configuration dialog stays open.
-            Dim errmsg As String = "CopyUser: " & ex.Message
-            ApplicationTrace.ToLogandDisplay(errmsg)
+            ApplicationTrace.ToLogandDisplay("CopyUser: " & ex.Message)
         End Try
     End Sub
 
@@ -328,14 +326,12 @@ Partial Public Class frmConfiguration
                         cmbUserName.SelectedIndex = cmbUserName.Items.Count - 1
 
                         'Log a successful addition
-                        Dim AppINI As String = String.Concat("User (", .NewUser.UserID.ToString(), ") ", .NewUser.UserName, " added successfully")
-                        ApplicationTrace.ToLogandDisplay(AppINI)
+                        ApplicationTrace.ToLogandDisplay(String.Concat("User (", .NewUser.UserID.ToString(), ") ", .NewUser.UserName, " added successfully"))
                     End If
                 End With
             End Using
         Catch ex As Exception
-            Dim errmsg As String = "CreateUser: " & ex.Message
-            ApplicationTrace.ToLogandDisplay(errmsg)
+            ApplicationTrace.ToLogandDisplay("CreateUser: " & ex.Message)
         End Try
     End Sub
 
@@ -356,8 +352,7 @@ Partial Public Class frmConfiguration
 
         If confirmDelete = Windows.Forms.DialogResult.Yes Then
             ' The name is taken from the combo before the list is rebuilt.
-            Dim SysLog As String = "User " & cmbUserName.Text & " was deleted by " & CCurrent.UserName
-            ApplicationTrace.ToLog(SysLog)
+            ApplicationTrace.ToLog("User " & cmbUserName.Text & " was deleted by " & CCurrent.UserName)
             Dim n As Integer
             ' Set before the combo is cleared and refilled, so handlers that check ConfigIsLoading
             ' treat the rebuild as loading.

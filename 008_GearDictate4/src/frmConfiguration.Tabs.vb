@@ -12,13 +12,11 @@ Partial Public Class frmConfiguration
             ' The dialog edits ClonedUser, the working copy, and the log records which current
             ' user made the change.
             Using frm As New frmResetPassword
-                Dim szMsg As String
                 frm.UserToChange = ClonedUser(UserIndex)
                 frm.TopMost = CConfig.bTopMost
                 If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                     'Log this action
-                    szMsg = "User " & ClonedUser(UserIndex).UserName & "'s password was changed by " & CCurrent.UserName
-                    ApplicationTrace.ToLog(szMsg)
+                    ApplicationTrace.ToLog("User " & ClonedUser(UserIndex).UserName & "'s password was changed by " & CCurrent.UserName)
 
                     'tell then they were succesful
                     MessageBox.Show("The password for user '" & ClonedUser(UserIndex).UserName & _

@@ -121,8 +121,7 @@ Public Class frmFootPedalTester
                     If devid = 2330 Or devid = &H1844 Or devid = &H184C Then
                         _currentSPDevID = devinfo.InstanceID
                         _SMDeviceActive = True
-                        Dim msg As String = String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", devinfo.DeviceTypeName, devinfo.LFHNumber, devinfo.FirmwareVersion)
-                        ApplicationTrace.ToLog(msg)
+                        ApplicationTrace.ToLog(String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", devinfo.DeviceTypeName, devinfo.LFHNumber, devinfo.FirmwareVersion))
 
                         ' This model has a special button, so its panel is shown even when
                         ' PedalType is 6.
@@ -140,8 +139,7 @@ Public Class frmFootPedalTester
             Next
 
         Catch ex As Exception
-            Dim msg As String = "Error Activating SpeechMike™: " & ex.ToString
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("Error Activating SpeechMike™: " & ex.ToString)
         End Try
     End Sub
 
@@ -156,8 +154,7 @@ Public Class frmFootPedalTester
             End If
 
         Catch ex As Exception
-            Dim msg As String = "DeActivate SpeechMike™ Error: " & ex.Message
-            ApplicationTrace.ToLog(msg)
+            ApplicationTrace.ToLog("DeActivate SpeechMike™ Error: " & ex.Message)
         End Try
     End Sub
 

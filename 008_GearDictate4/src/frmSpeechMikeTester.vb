@@ -49,9 +49,8 @@ Public Class frmSpeechMikeTester
 
                         _SMDeviceActive = True
 
-                        Dim sValue As String = String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", _
-                                                             smDevice.DeviceTypeName, smDevice.LFHNumber, smDevice.FirmwareVersion)
-                        ApplicationTrace.ToLog(sValue)
+                        ApplicationTrace.ToLog(String.Format("SpeechMike™ Device Activated. Model:{0} (LFH-{1}) Firmware Version:{2}", _
+                                                             smDevice.DeviceTypeName, smDevice.LFHNumber, smDevice.FirmwareVersion))
 
                         Select Case smDevice.LFHNumber
 
@@ -99,8 +98,7 @@ Public Class frmSpeechMikeTester
 
                 Catch ex As Exception
 
-                    Dim sValue As String = "Change Display State Error: " & ex.Message
-                    ApplicationTrace.ToLog(sValue)
+                    ApplicationTrace.ToLog("Change Display State Error: " & ex.Message)
 
                 End Try
 
@@ -112,8 +110,7 @@ Public Class frmSpeechMikeTester
 
         Catch ex As Exception
 
-            Dim sValue As String = "Error Activating Speechmike™: " & ex.ToString
-            ApplicationTrace.ToLog(sValue)
+            ApplicationTrace.ToLog("Error Activating Speechmike™: " & ex.ToString)
 
         End Try
 
@@ -134,8 +131,7 @@ Public Class frmSpeechMikeTester
 
                 Catch ex As Exception
 
-                    Dim sValue As String = "Change Display State Error: " & ex.Message
-                    ApplicationTrace.ToLog(sValue)
+                    ApplicationTrace.ToLog("Change Display State Error: " & ex.Message)
 
                 End Try
 
@@ -150,8 +146,7 @@ Public Class frmSpeechMikeTester
 
         Catch ex As Exception
 
-            Dim sValue As String = "DeActivate SpeechMike™ Error: " & ex.Message
-            ApplicationTrace.ToLog(sValue)
+            ApplicationTrace.ToLog("DeActivate SpeechMike™ Error: " & ex.Message)
 
         End Try
 
