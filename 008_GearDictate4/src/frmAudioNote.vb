@@ -543,9 +543,7 @@ Public Class frmAudioNote
     End Sub
 
     Private Function CreateNoteAudioFile() As Boolean
-        Dim thing As New CreateWaveFile(NoteFile)
-
-        Return thing.CreateWave(New WaveFormat)
+        Return New CreateWaveFile(NoteFile).CreateWave(New WaveFormat)
 
     End Function
 

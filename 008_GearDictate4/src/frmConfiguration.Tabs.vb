@@ -428,12 +428,11 @@ Partial Public Class frmConfiguration
     Private Sub btnAddFiller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFiller.Click
         If DemographicsDataView.SelectedCells.Count = 1 Then
             Dim nIndex As Integer = DemographicsDataView.SelectedCells.Item(0).RowIndex
-            Dim nStart As Integer = nIndex
 
             ' Column 0 is the 1-based order number. Rows from the insertion point are shifted up
             ' by one first. For example, selecting row 2 (order 3) moves it to 4, and the filler
             ' takes order 3.
-            For x As Integer = nStart To DemographicsDataView.Rows.Count - 1
+            For x As Integer = nIndex To DemographicsDataView.Rows.Count - 1
                 DemographicsDataView.Rows(x).Cells(0).Value = CInt(DemographicsDataView.Rows(x).Cells(0).Value) + 1
             Next x
 

@@ -245,10 +245,8 @@ Public Class frmDemographics
     Private Sub lstPickList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstPickList.Click
         Dim plCode As String = "0"
         Try
-            Dim iIndex As Integer = lstPickList.SelectedIndex
-            If iIndex = -1 Then Exit Sub 'no selection
-            Dim Dpli As DemographicConfig.PickListItem = CType(lstPickList.SelectedItem, DemographicConfig.PickListItem)
-            plCode = Dpli.PickListCode
+            If lstPickList.SelectedIndex = -1 Then Exit Sub 'no selection
+            plCode = CType(lstPickList.SelectedItem, DemographicConfig.PickListItem).PickListCode
             ' GroupBox2.Tag holds the Name of the text box the list was opened for. Controls are
             ' looked up by that Name.
             If Me.GroupBox1.Controls.ContainsKey(Me.GroupBox2.Tag.ToString) Then

@@ -59,9 +59,7 @@ Public Class frmResetPassword
 
     Private Sub btnVerify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVerify.Click
 
-        Dim sVerification As String = txtVerification.Text
-
-        If sVerification = _UserToChange.UserPass Then
+        If txtVerification.Text = _UserToChange.UserPass Then
 
             gbxPassword.Visible = True
 
