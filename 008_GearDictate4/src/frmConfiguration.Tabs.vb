@@ -460,19 +460,19 @@ Partial Public Class frmConfiguration
     Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
         If DemographicsDataView.SelectedCells.Count = 1 Then
             Dim cell As DataGridViewCell
-            Dim nIndex1 As Integer
+            Dim nOrder As Integer
 
             cell = DemographicsDataView.SelectedCells.Item(0)
             ' The last row cannot move down.
             If cell.RowIndex < DemographicsDataView.Rows.Count - 1 Then
                 With DemographicsDataView.Rows(cell.RowIndex)
-                    nIndex1 = CInt(.Cells(0).Value)
+                    nOrder = CInt(.Cells(0).Value)
                     Dim rowNext As DataGridViewRow = DemographicsDataView.Rows(cell.RowIndex + 1)
 
                     ' The two rows swap order numbers, Sort reorders the list, and the selection
                     ' follows the moved row.
-                    .Cells(0).Value = nIndex1 + 1
-                    rowNext.Cells(0).Value = nIndex1
+                    .Cells(0).Value = nOrder + 1
+                    rowNext.Cells(0).Value = nOrder
                     ClonedUser(UserIndex).DemographicSetup.Sort()
                     ' Mono keeps the old cell selected as well, though MultiSelect is off.
                     DemographicsDataView.ClearSelection()
@@ -486,17 +486,17 @@ Partial Public Class frmConfiguration
     Private Sub btnMoveUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUp.Click
         If DemographicsDataView.SelectedCells.Count = 1 Then
             Dim cell As DataGridViewCell
-            Dim nIndex1 As Integer
+            Dim nOrder As Integer
 
             cell = DemographicsDataView.SelectedCells.Item(0)
             ' The first row cannot move up.
             If cell.RowIndex > 0 Then
                 With DemographicsDataView.Rows(cell.RowIndex)
-                    nIndex1 = CInt(.Cells(0).Value)
+                    nOrder = CInt(.Cells(0).Value)
                     Dim rowPrevious As DataGridViewRow = DemographicsDataView.Rows(cell.RowIndex - 1)
 
-                    .Cells(0).Value = nIndex1 - 1
-                    rowPrevious.Cells(0).Value = nIndex1
+                    .Cells(0).Value = nOrder - 1
+                    rowPrevious.Cells(0).Value = nOrder
                     ClonedUser(UserIndex).DemographicSetup.Sort()
                     DemographicsDataView.ClearSelection()
                     rowPrevious.Cells(cell.ColumnIndex).Selected = True
@@ -726,7 +726,7 @@ Partial Public Class frmConfiguration
     Private Sub txtFileNaming_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtFileNaming.Validating
         Dim bInvalid As Boolean = False
         Dim bUnclosed As Boolean = False
-        Dim bReportLocked As Boolean = False
+        Dim bInvalidField As Boolean = False
         Dim bUserRequired As Boolean = True
         Dim chNext As Char
         Dim bufMacro As StringBuilder = New StringBuilder
@@ -759,7 +759,7 @@ Partial Public Class frmConfiguration
                         ' "<>" is reported as an invalid field, with an empty name in the message.
                         If bufMacro.Length = 0 Then
                             ' Cannot use empty macros
-                            bReportLocked = True
+                            bInvalidField = True
                             Exit For
                         End If
 
@@ -778,7 +778,7 @@ Partial Public Class frmConfiguration
                         ' An unmatched field keeps its text in bufMacro, and the error message
                         ' below shows that text.
                         If bufMacro.Length > 0 Then
-                            bReportLocked = True
+                            bInvalidField = True
                             Exit For
                         Else
                             bUnclosed = False
@@ -803,7 +803,7 @@ Partial Public Class frmConfiguration
             End Select
         Next x
 
-        If bInvalid Or bUnclosed Or bReportLocked Or bUserRequired Or nExtensionSize > 250 Then
+        If bInvalid Or bUnclosed Or bInvalidField Or bUserRequired Or nExtensionSize > 250 Then
             e.Cancel = True
 
             Dim bufErrors As New StringBuilder
@@ -813,7 +813,7 @@ Partial Public Class frmConfiguration
                 bufErrors.Append("A User Name field is mandatory")
             ElseIf bInvalid Then
                 bufErrors.Append("There are invalid characters")
-            ElseIf bReportLocked Then
+            ElseIf bInvalidField Then
                 bufErrors.Append("The '" & bufMacro.ToString & "' field is invalid")
             ElseIf bUnclosed Then
                 bufErrors.Append("There are missing characters")
