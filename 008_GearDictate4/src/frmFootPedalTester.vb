@@ -210,17 +210,17 @@ Public Class frmFootPedalTester
 
     End Sub
 
-    Private _bAlreadyAwake As Boolean
+    Private _bShowingWarning As Boolean
     Private Sub _spmikeControl_SPMEventDeviceDisconnected(ByVal lDeviceID As Integer) Handles _spmikeControl.SPMEventDeviceDisconnected
         Dim swarning As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(swarning)
         'SpMike Recovers from an unexpected unplug and will perform plug and play on a disconnected device automatically.
         'Call Deactivate/Reactivate here just makes them unecessarily unhappy.
 
-        If _bAlreadyAwake = False Then 'guard against message loop
-            _bAlreadyAwake = True
+        If _bShowingWarning = False Then 'guard against message loop
+            _bShowingWarning = True
             MessageBox.Show(swarning, "NA", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            _bAlreadyAwake = False
+            _bShowingWarning = False
         End If
 
     End Sub

@@ -180,20 +180,20 @@ Public Class frmSpeechMikeTester
 
     Private Sub _spmikeControl_SPMEventDeviceDisconnected(ByVal lDeviceID As Integer) Handles _spmikeControl.SPMEventDeviceDisconnected
 
-        Static _Going_to_Destroy_DictAp As Boolean
+        Static bShowingWarning As Boolean
 
         Console.WriteLine(_spmikeControl.DeviceInfoFromId(lDeviceID).ProductID)
 
         Dim sValue As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(sValue)
 
-        If Not _Going_to_Destroy_DictAp Then
+        If Not bShowingWarning Then
 
-            _Going_to_Destroy_DictAp = True
+            bShowingWarning = True
 
             MessageBox.Show(sValue, "NA", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-            _Going_to_Destroy_DictAp = False
+            bShowingWarning = False
 
         End If
 
