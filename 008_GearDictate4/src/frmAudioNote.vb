@@ -275,8 +275,7 @@ Public Class frmAudioNote
         If My.Computer.FileSystem.FileExists(NoteFile) Then
             My.Computer.FileSystem.DeleteFile(NoteFile)
             If CConfig.bAudit Then
-                Dim sMsg As String = "Removing Audio note: " & NoteFile
-                ApplicationTrace.ToLog(sMsg)
+                ApplicationTrace.ToLog("Removing Audio note: " & NoteFile)
             End If
         End If
 
@@ -300,8 +299,7 @@ Public Class frmAudioNote
                     My.Computer.FileSystem.CurrentDirectory = AppPath
 
                     If CConfig.bAudit Then
-                        Dim sMsg As String = "Saving/Overwriting Audio Note: " & .FileName
-                        ApplicationTrace.ToLog(sMsg)
+                        ApplicationTrace.ToLog("Saving/Overwriting Audio Note: " & .FileName)
                     End If
 
                     ' Clearing the name keeps the closing prompt from offering to save again.
@@ -519,35 +517,33 @@ Public Class frmAudioNote
 
         ' Codes not listed are ignored.
         Select Case iMM
-            Case 12
+            Case MapConstants.mpcEnd
                 ToEnd()
-            Case 4
+            Case MapConstants.mpcFF
                 SetPanelImage(pbxForwardNote, True)
                 Forward()
-            Case 11
+            Case MapConstants.mpcHome
                 Home()
-            Case 14
+            Case MapConstants.mpcNext
                 cmdSave.PerformClick()
-            Case 0
+            Case MapConstants.mpcPause
                 SetPanelImage(pbxPause, True)
                 StopNoteAudio(True)
                 SetPanelImage(pbxPause, False)
-            Case 1
+            Case MapConstants.mpcPlay
                 SetPanelImage(pbxPlay, True)
                 Play()
-            Case 2
+            Case MapConstants.mpcRecord
                 SetPanelImage(pbxRecord, True)
                 Record()
-            Case 3
+            Case MapConstants.mpcRewind
                 SetPanelImage(pbxRewindNote, True)
                 Rewind()
         End Select
     End Sub
 
     Private Function CreateNoteAudioFile() As Boolean
-        Dim thing As New CreateWaveFile(NoteFile)
-
-        Return thing.CreateWave(New WaveFormat)
+        Return New CreateWaveFile(NoteFile).CreateWave(New WaveFormat)
 
     End Function
 
