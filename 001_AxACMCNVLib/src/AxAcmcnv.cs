@@ -352,8 +352,7 @@ namespace AxACMCNVLib {
       if ((this.ocx == null)) {
         throw new AxHost.InvalidActiveXStateException("Convert", AxHost.ActiveXInvokeKind.MethodInvoke);
       }
-      int returnValue = this.ocx.Convert(nUID);
-      return returnValue;
+      return this.ocx.Convert(nUID);
     }
     
     /// <summary>
@@ -364,8 +363,7 @@ namespace AxACMCNVLib {
       if ((this.ocx == null)) {
         throw new AxHost.InvalidActiveXStateException("GetFormat", AxHost.ActiveXInvokeKind.MethodInvoke);
       }
-      int returnValue = this.ocx.GetFormat();
-      return returnValue;
+      return this.ocx.GetFormat();
     }
     
     /// <summary>
