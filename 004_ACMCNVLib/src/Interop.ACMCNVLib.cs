@@ -14,8 +14,8 @@ namespace ACMCNVLib
         private void Init()
         {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
-            System.Guid tmp = new System.Guid(new byte[] { 165, 140, 109, 113, 253, 85, 214, 17, 188, 34, 0, 96, 8, 223, 122, 236 });
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pCP);
+            System.Guid eventsGuid = new System.Guid(new byte[] { 165, 140, 109, 113, 253, 85, 214, 17, 188, 34, 0, 96, 8, 223, 122, 236 });
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out pCP);
             m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }

@@ -22,8 +22,8 @@ namespace GDTrdWizard {
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
-        public __GDTrd4_EventProvider(object a) {
-            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(a));
+        public __GDTrd4_EventProvider(object container) {
+            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(container));
         }
         
         public void Dispose() {
