@@ -10,7 +10,7 @@ Public Class frmDownload
     Dim bDownloading As Boolean = False
     Dim bWaiting As Boolean = False
     Dim cStopWatch As Stopwatch = Nothing
-    Dim sUploadFile As String = ""
+    Dim sLocalFile As String = ""
 
     Private WithEvents cDownloadClient As New WebClient
 
@@ -80,11 +80,11 @@ Public Class frmDownload
     Private Sub btnInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInstall.Click
 
         If bDownloaded Then
-            StartFile(sUploadFile)
+            StartFile(sLocalFile)
             Close()
         Else
             chkClose.Enabled = False
-            sUploadFile = Path.Combine(Path.GetTempPath, _DownloadFile)
+            sLocalFile = Path.Combine(Path.GetTempPath, _DownloadFile)
             StartDownloading()
         End If
 
@@ -93,12 +93,12 @@ Public Class frmDownload
     Private Sub btnSaveToFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveToFolder.Click
 
         If bDownloaded Then
-            StartFile(Path.GetDirectoryName(sUploadFile))
+            StartFile(Path.GetDirectoryName(sLocalFile))
         Else
             Me.SaveFileDialog1.FileName = _DownloadFile
             If Me.SaveFileDialog1.ShowDialog = System.Windows.Forms.DialogResult.OK AndAlso SaveFileDialog1.FileName.Length > 0 Then
                 chkClose.Enabled = True
-                sUploadFile = SaveFileDialog1.FileName
+                sLocalFile = SaveFileDialog1.FileName
                 StartDownloading()
             End If
         End If
@@ -134,7 +134,7 @@ Public Class frmDownload
                         System.Media.SystemSounds.Asterisk.Play()
                     End If
                 Else
-                    StartFile(sUploadFile)
+                    StartFile(sLocalFile)
                     Close()
                 End If
             End If
@@ -244,10 +244,10 @@ Public Class frmDownload
 
         lblFileInfo.Text = String.Format("{0} from downloads.example", _DownloadFile)
 
-        If sUploadFile.ToLower.StartsWith(My.Computer.FileSystem.SpecialDirectories.Temp.ToLower) Then
+        If sLocalFile.ToLower.StartsWith(My.Computer.FileSystem.SpecialDirectories.Temp.ToLower) Then
             lblLocation.Text = "Temporary File"
         Else
-            lblLocation.Text = sUploadFile
+            lblLocation.Text = sLocalFile
         End If
 
         lblLocation.Refresh()
@@ -266,7 +266,7 @@ Public Class frmDownload
         cDownloadClient.UseDefaultCredentials = True
 
         cStopWatch = Stopwatch.StartNew
-        cDownloadClient.DownloadFileAsync(_DownloadUri, sUploadFile)
+        cDownloadClient.DownloadFileAsync(_DownloadUri, sLocalFile)
 
     End Sub
 
