@@ -157,11 +157,11 @@ Public Class frmDownload
         Dim doWrittenMB As Double = doWrittenKB / 1024
         Dim doTotalBytesKB As Double = lTotalBytesToReceive / 1024
         Dim doTotalBytesMB As Double = doTotalBytesKB / 1024
-        Dim doKB As Double = lBytesReceived / cStopWatch.ElapsedMilliseconds
+        Dim doBytesPerMs As Double = lBytesReceived / cStopWatch.ElapsedMilliseconds
 
-        Dim waste As Double = lTotalBytesToReceive - lBytesReceived
-        Dim wasteSec As Double = waste / doKB
-        Dim remaining As TimeSpan = TimeSpan.FromMilliseconds(wasteSec)
+        Dim doBytesLeft As Double = lTotalBytesToReceive - lBytesReceived
+        Dim doMsLeft As Double = doBytesLeft / doBytesPerMs
+        Dim remaining As TimeSpan = TimeSpan.FromMilliseconds(doMsLeft)
 
         Dim sb As New StringBuilder
 
@@ -191,7 +191,7 @@ Public Class frmDownload
         lblTime.Refresh()
 
         ' Compute the average transfer rate of the download 
-        Me.lblXferRate.Text = Math.Round(doKB * 1000 / 1024, 0) & "KB/sec"
+        Me.lblXferRate.Text = Math.Round(doBytesPerMs * 1000 / 1024, 0) & "KB/sec"
         lblXferRate.Refresh()
 
     End Sub
