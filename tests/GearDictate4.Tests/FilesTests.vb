@@ -58,7 +58,7 @@ Public Class FilesTests
     End Function
 
     <Fact>
-    Public Sub D1_NewAsksAboutTheOpenDictationAndNamesTheNextByTheMask()
+    Public Sub NewAsksAboutTheOpenDictationAndNamesTheNextByTheMask()
         Using f As frmMain = Main("<User Name>-<Report ID>-<Priority>")
             CCurrent.DemographicSetup.First(Function(d) d.ID = "SUB").DefaultValue = "42"
             Invoke(f, "NewDictation")
@@ -85,7 +85,7 @@ Public Class FilesTests
     End Sub
 
     <Fact>
-    Public Sub D2_SaveAsOpenThenOpenIncompleteReopensItAtItsData()
+    Public Sub SaveAsOpenThenOpenIncompleteReopensItAtItsData()
         Using f As frmMain = Main()
             Invoke(f, "NewDictation")
             CData.DefSubject = "77"
@@ -117,7 +117,7 @@ Public Class FilesTests
     End Sub
 
     <Fact>
-    Public Sub D2_SaveAsCompletesTheDictationUnderTheChosenNameAndStartsANewOne()
+    Public Sub SaveAsCompletesTheDictationUnderTheChosenNameAndStartsANewOne()
         Using f As frmMain = Main()
             Invoke(f, "NewDictation")
             CData.DefSubject = "77"
@@ -144,7 +144,7 @@ Public Class FilesTests
     End Sub
 
     <Fact>
-    Public Sub D3_CompleteConvertsOnTheSingleRouteAndTheReviewBringsBackItsDemographics()
+    Public Sub CompleteConvertsOnTheSingleRouteAndTheReviewBringsBackItsDemographics()
         Using f As frmMain = Main()
             GDHelper.GetRoutes(New String() {"Transcription"})
             CConfig.bSingleRouteNoDialog = True
@@ -215,7 +215,7 @@ Public Class FilesTests
     End Sub
 
     <Fact>
-    Public Sub D4_EraseMovesTheDictationToTheArchive()
+    Public Sub EraseMovesTheDictationToTheArchive()
         Using f As frmMain = Main()
             Invoke(f, "NewDictation")
             Record(f, 300)
@@ -230,7 +230,7 @@ Public Class FilesTests
     End Sub
 
     <Fact>
-    Public Sub D5_SavedTemplateInsertsAtThePosition()
+    Public Sub SavedTemplateInsertsAtThePosition()
         Using f As frmMain = Main()
             Invoke(f, "NewDictation")
             Record(f, 500)

@@ -106,7 +106,7 @@ Public Class RecordTests
     End Function
 
     <Fact>
-    Public Sub R1_RecordPauseResumeAndSilenceDetection()
+    Public Sub RecordPauseResumeAndSilenceDetection()
         Using main As frmMain = Open(New frmMain, 600)
             Dim sc As StudioControl = main.StudioControl1
             ' 300 ms of the tone, the hardware Pause holds the recording (the rest of the tone is not kept), Record resumes: 200 ms of silence
@@ -140,7 +140,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub R1_MaximumLengthStopsTheRecording()
+    Public Sub MaximumLengthStopsTheRecording()
         Using main As frmMain = Open(New frmMain, 0)
             Dim studio As StudioControl = main.StudioControl1
             CCurrent.MaxDictationSize = 300
@@ -159,7 +159,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub R1_InsertOverwriteAndAppendRules()
+    Public Sub InsertOverwriteAndAppendRules()
         Dim base As Byte() = Tone(1000)
         Using main As frmMain = Open(New frmMain, 0, base)
             Dim studio As StudioControl = main.StudioControl1
@@ -202,7 +202,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub R2_PlayPauseSeekModesHomeEndAndClick()
+    Public Sub PlayPauseSeekModesHomeEndAndClick()
         Using main As frmMain = Open(New frmMain, 0, Tone(5000))
             Dim sc As StudioControl = main.StudioControl1
             Press(main, "pbxPlay")
@@ -248,7 +248,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub N4_PriorityDeleteMarkAndRecordMode()
+    Public Sub PriorityDeleteMarkAndRecordMode()
         Using main As frmMain = Open(New frmMain, 0, Tone(1000))
             Dim sc As StudioControl = main.StudioControl1
             Invoke(main, "btnPriority_Click", main, EventArgs.Empty)
@@ -287,7 +287,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub N1_TextNoteAtThePositionWithItsMarkerKeptOnSave()
+    Public Sub TextNoteAtThePositionWithItsMarkerKeptOnSave()
         Dim main As frmMain = Open(MainForm(), 0, Tone(3000))
         Dim sc As StudioControl = main.StudioControl1
         sc.SeekTo(2000)
@@ -321,7 +321,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub N2_AudioNoteRecordedByTheHardwareKeysSavedAndCancelled()
+    Public Sub AudioNoteRecordedByTheHardwareKeysSavedAndCancelled()
         Dim main As frmMain = Open(MainForm(), 600)
         Dim nte As String = Path.ChangeExtension(CurrentFile, ".nte")
         Dim key = Sub(f As Integer) Invoke(main, "DoHardwareFunction", f, True)
@@ -384,7 +384,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub N3_DemographicsEnteredAndEditedNameTheDictationAndAreKept()
+    Public Sub DemographicsEnteredAndEditedNameTheDictationAndAreKept()
         Dim main As frmMain = MainForm()
         Dim app As String = StartTests.NewAppPath()
         SetDemographics()
@@ -427,7 +427,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub N3_InputRefusesEmptyRequiredOffListAndLettersInNumericFields()
+    Public Sub InputRefusesEmptyRequiredOffListAndLettersInNumericFields()
         MainForm()
         StartTests.NewAppPath()
         SetDemographics()
@@ -461,7 +461,7 @@ Public Class RecordTests
     End Sub
 
     <Fact>
-    Public Sub N3_PickListRefusesADuplicateEntry()
+    Public Sub PickListRefusesADuplicateEntry()
         StartTests.NewAppPath()
         Using pick As New frmPickList()
             pick.Show()
