@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports System.Reflection
 Imports GearDictate4
 
-''' <summary>C1, C2 and R3: the configuration dialog from the main window, its password, and the volume windows.</summary>
+''' <summary>The configuration dialog from the main window, its password, and the volume windows.</summary>
 Public Class ConfigTests
 
     ''' <summary>

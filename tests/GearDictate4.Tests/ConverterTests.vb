@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports AxACMCNVLib
 
-''' <summary>L3 and D3's conversion: the ACM converter control as the program creates it.</summary>
+''' <summary>The ACM converter control as the program creates it.</summary>
 Public Class ConverterTests
 
     Friend Shared Function WaveBytes(ByVal rate As Integer, ByVal bits As Short, ByVal channels As Short, ByVal data As Byte()) As Byte()

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports GearDictate4
 Imports SpMikeCtrl
 
-''' <summary>H1-H4: SpeechMike, foot pedals, DirectRec and the barcode hook drive frmMain's mapped
+''' <summary>SpeechMike, foot pedals, DirectRec and the barcode hook drive frmMain's mapped
 ''' functions. Mapped function 9 (route + complete) marks Boundry; with a dialog displayed it does
 ''' nothing else, so it shows which mapping an event took.</summary>
 Public Class DeviceTests

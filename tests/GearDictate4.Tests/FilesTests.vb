@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports GearDictate4
 
-''' <summary>D1-D5: dictation files from the main window, and the data kept in them.</summary>
+''' <summary>Dictation files from the main window, and the data kept in them.</summary>
 Public Class FilesTests
 
     Private Shared ReadOnly Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance

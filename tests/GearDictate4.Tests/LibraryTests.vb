@@ -1,7 +1,7 @@
 Imports Velvavan.Gear.UI
 Imports Velvavan.HASP
 
-''' <summary>L1 and L2: the playback bar asks before it moves; the dongle stand-in grants nothing.</summary>
+''' <summary>The playback bar asks before it moves; the dongle stand-in grants nothing.</summary>
 Public Class LibraryTests
 
     Private Class UserBar

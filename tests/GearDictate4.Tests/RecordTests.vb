@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports GearDictate4
 
-''' <summary>R1, R2, N4, N1, N2, N3: recording, playing, notes and demographics as the main window drives them.</summary>
+''' <summary>Recording, playing, notes and demographics as the main window drives them.</summary>
 Public Class RecordTests
 
     ' Dictations here are 11025 Hz 16-bit mono, the program's default: 22050 bytes a second.

@@ -4,7 +4,7 @@ Imports GearDictate4
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>S1 and S2: the program's first start, and the demo trial that guards every dictation.</summary>
+''' <summary>The program's first start, and the demo trial that guards every dictation.</summary>
 
 Public Class StartTests
 

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports GearDictateUpdater
 
-''' <summary>U1: the updater's frmDownload, fed local file addresses instead of the download site.</summary>
+''' <summary>The updater's frmDownload, fed local file addresses instead of the download site.</summary>
 Public Class UpdaterTests
 
     Private Shared Function Ctl(ByVal f As Form, ByVal name As String) As Control

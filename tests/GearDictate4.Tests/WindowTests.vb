@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Reflection
 Imports GearDictate4
 
-''' <summary>S2 (the trial's end at a new dictation) and W1-W7: frmMain's window, help, About, session, update, close and alerts.</summary>
+''' <summary>The trial's end at a new dictation, and frmMain's window, help, About, session, update, close and alerts.</summary>
 Public Class WindowTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
