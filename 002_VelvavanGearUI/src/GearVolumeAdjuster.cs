@@ -286,20 +286,20 @@ namespace Velvavan.Gear.UI
             double percentage = Convert.ToDouble(e.X) / Convert.ToDouble(Width);
             int newSetting = Convert.ToInt32(_barCount * percentage);
 
+            if (newSetting > _barCount)
+                newSetting = _barCount;
+            else if (newSetting < 0)
+                newSetting = 0;
+
             if (e.Button == MouseButtons.Right)
             {
                 if (OnUserVolumeRightClick != null)
-                    OnUserVolumeRightClick(Math.Max(0, Math.Min(_barCount, newSetting)));
+                    OnUserVolumeRightClick(newSetting);
                 return;
             }
 
             // Saved before the overwrite so MouseUp can restore it if the host refuses.
             _barBeforeDrag = _position;
-
-            if (newSetting > _barCount)
-                newSetting = _barCount;
-            else if (newSetting < 0)
-                newSetting = 0;
 
             _position = newSetting;
 
