@@ -121,26 +121,25 @@ Public Class ConfigTests
         CCurrent.SpeakerVolume = 50
         Using main As frmMain = New frmMain()
             Dim controlsOf As Func(Of frmControls) = Function() DirectCast(main.GetType().GetProperty("controlsForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), frmControls)
-            Dim press As Action(Of Control, Integer) =
-                Sub(bar, x)
-                    Invoke(bar, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
-                    Invoke(bar, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, 5, 0))
+            Dim press As Action(Of Control, Integer, MouseButtons) =
+                Sub(bar, x, button)
+                    Invoke(bar, "OnMouseDown", New MouseEventArgs(button, 1, x, 5, 0))
+                    Invoke(bar, "OnMouseUp", New MouseEventArgs(button, 1, x, 5, 0))
                 End Sub
 
             ' a change is heard at once; Cancel puts the saved volume back
             Invoke(main, "ShowAudioControls")
-            press(controlsOf().MicVolume, controlsOf().MicVolume.Width * 4 \ 5)
+            press(controlsOf().MicVolume, controlsOf().MicVolume.Width * 4 \ 5, MouseButtons.Left)
             Assert.Equal(80S, main.StudioControl1.RecordingVolume)
             ' a right press is no volume change
-            Invoke(controlsOf().MicVolume, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 1, 5, 0))
-            Invoke(controlsOf().MicVolume, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 1, 5, 0))
+            press(controlsOf().MicVolume, 1, MouseButtons.Right)
             Assert.Equal(80S, main.StudioControl1.RecordingVolume)
             controlsOf().btnCancel.PerformClick()
             Assert.Equal(50S, main.StudioControl1.RecordingVolume)
 
             ' Save keeps it
             Invoke(main, "ShowAudioControls")
-            press(controlsOf().SpeakerVolume, controlsOf().SpeakerVolume.Width \ 5)
+            press(controlsOf().SpeakerVolume, controlsOf().SpeakerVolume.Width \ 5, MouseButtons.Left)
             controlsOf().btnSave.PerformClick()
             Assert.Equal(20S, main.StudioControl1.PlayerVolume)
             Dim read As New SystemConfig()
