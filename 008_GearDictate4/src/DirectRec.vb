@@ -193,6 +193,7 @@ Public Class DirectRec
 
 	'--- ウィンドウプロシージャをセット
     Private Declare Function SetWindowLongA Lib "user32" (ByVal hwd As IntPtr, ByVal nIndex As Integer, ByVal dt As WindowProcDelegate) As Integer
+    Private Declare Function SetWindowLongA Lib "user32" (ByVal hwd As IntPtr, ByVal nIndex As Integer, ByVal dt As Integer) As Integer
 
 	'--- ウィンドウプロシージャを呼び出す
     Private Declare Function CallWindowProcA Lib "user32" (ByVal oldproc As Integer, ByVal hwd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As IntPtr
@@ -214,8 +215,8 @@ Public Class DirectRec
 	Private _hDevice As Integer = 0
 
 	''' <summary>
-	''' This is 0 while no device is held. It is set on arrival and cleared on removal of that same
-	''' handle.
+	''' This is 0 while no device is held. It is set on arrival, and cleared when opening it fails or
+	''' on removal of that same handle.
 	''' </summary>
 	Public ReadOnly Property hDevice() As Integer
         Get
@@ -321,6 +322,9 @@ Public Class DirectRec
                 DrClose(_hDevice)
             End If
             DrUninitialize()
+            If OldWndProc <> 0 Then
+                SetWindowLongA(New IntPtr(_hWnd), GWL_WNDPROC, OldWndProc)
+            End If
         End If
         Me.disposedValue = True
     End Sub
@@ -381,7 +385,9 @@ Public Class DirectRec
                     ' The handle is stored before DirrecConnect because DrOpen is called with
                     ' _hDevice.
                     _hDevice = lParam
-                    Call DirrecConnect()
+                    If DirrecConnect() <> DR_ERROR_SUCCESS Then
+                        _hDevice = 0
+                    End If
                 End If
 
             Case DR_DEVICEREMOVECOMPLETE
