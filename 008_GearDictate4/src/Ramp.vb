@@ -53,6 +53,8 @@ Public Class Ramp
 		End Get
 		Set(value As Color)
 			_colorGradientLow = value
+			Me.CreateGradientBrushes()
+			Me.Invalidate()
 		End Set
 	End Property
 	<Description("Set the High Color of the Gradient Display."), Category("Appearance")>
@@ -62,6 +64,8 @@ Public Class Ramp
 		End Get
 		Set(value As Color)
 			_colorGradientHigh = value
+			Me.CreateGradientBrushes()
+			Me.Invalidate()
 		End Set
 	End Property
 	<Description("The underlying value of the control."), Category("Appearance")>
@@ -85,8 +89,8 @@ Public Class Ramp
 #Region "Private Drawing Methods"
     Private Sub CreateGradientBrushes()
 		' A zero-size control is skipped, and the old brush is disposed before it is replaced. The
-		' gradient colours are read only here, so changes to ColorGradientLow/High appear after
-		' the next resize.
+		' gradient colours are read only here, so the ColorGradientLow/High setters rebuild the
+		' brush when they change.
 		If Me.Width > 0 AndAlso Me.Height > 0 Then
 			If _brushFill IsNot Nothing Then _brushFill.Dispose()
 			_brushFill = New Drawing2D.LinearGradientBrush(Me.DisplayRectangle, _colorGradientHigh, _colorGradientLow, LinearGradientMode.Vertical)
@@ -223,6 +227,12 @@ Public Class Ramp
 	End Sub
 	Private Sub Ramp_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
 		Me.CreateGradientBrushes()
+	End Sub
+	Private Sub Ramp_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+		If _brushFill IsNot Nothing Then
+			_brushFill.Dispose()
+			_brushFill = Nothing
+		End If
 	End Sub
 #End Region
 
