@@ -49,10 +49,12 @@ Public Class TitleStripEx
 
 		' Draw line at the top of the ToolStrip
 		If owner.Height > 0 And owner.Width > 0 Then
-			e.Graphics.DrawLine(New Pen(Color.FromArgb(79, 85, 88)), 0, 0, Me.Width, 0)
-			e.Graphics.DrawLine(New Pen(Color.FromArgb(86, 94, 98)), 0, 1, Me.Width, 1)
-			e.Graphics.DrawLine(New Pen(Color.FromArgb(149, 154, 158)), 0, 2, Me.Width, 2)
-			e.Graphics.DrawLine(New Pen(Color.FromArgb(139, 147, 151)), 0, 3, Me.Width, 3)
+			Using pen0 As New Pen(Color.FromArgb(79, 85, 88)), pen1 As New Pen(Color.FromArgb(86, 94, 98)), pen2 As New Pen(Color.FromArgb(149, 154, 158)), pen3 As New Pen(Color.FromArgb(139, 147, 151))
+				e.Graphics.DrawLine(pen0, 0, 0, Me.Width, 0)
+				e.Graphics.DrawLine(pen1, 0, 1, Me.Width, 1)
+				e.Graphics.DrawLine(pen2, 0, 2, Me.Width, 2)
+				e.Graphics.DrawLine(pen3, 0, 3, Me.Width, 3)
+			End Using
 
 			' Draw the "shadow" immediately below the ToolStrip
 			Dim rectShadowOne As New Rectangle(0, 4, Me.Width, 10)
@@ -82,10 +84,12 @@ Public Class TitleStripEx
 			Dim g As Graphics = e.Graphics
 			' The same four top rows are redrawn in item coordinates so buttons do not break the
 			' strip's top edge.
-			g.DrawLine(New Pen(Color.FromArgb(79, 85, 88)), 0, 0, e.Item.Width, 0)
-			g.DrawLine(New Pen(Color.FromArgb(86, 94, 98)), 0, 1, e.Item.Width, 1)
-			g.DrawLine(New Pen(Color.FromArgb(149, 154, 158)), 0, 2, e.Item.Width, 2)
-			g.DrawLine(New Pen(Color.FromArgb(139, 147, 151)), 0, 3, e.Item.Width, 3)
+			Using pen0 As New Pen(Color.FromArgb(79, 85, 88)), pen1 As New Pen(Color.FromArgb(86, 94, 98)), pen2 As New Pen(Color.FromArgb(149, 154, 158)), pen3 As New Pen(Color.FromArgb(139, 147, 151))
+				g.DrawLine(pen0, 0, 0, e.Item.Width, 0)
+				g.DrawLine(pen1, 0, 1, e.Item.Width, 1)
+				g.DrawLine(pen2, 0, 2, e.Item.Width, 2)
+				g.DrawLine(pen3, 0, 3, e.Item.Width, 3)
+			End Using
 			If e.Item.Enabled And e.Item.Selected Then
 				' For a 40x30 item the fill covers x 2-36, y 3-26, and the outline below runs one
 				' pixel outside it, x 1-37, y 2-27.
