@@ -106,7 +106,8 @@ Public Class UserConfig
 	Public Overrides Function Equals(obj As Object) As Boolean
 		' Equality uses only UserGuid, while CompareTo orders by UserID. Two configs can therefore
 		' be equal yet sort apart, or sort together yet not be equal.
-		Dim other = CType(obj, UserConfig)
+		Dim other = TryCast(obj, UserConfig)
+		If other Is Nothing Then Return False
 		Return Me.UserGuid = (other.UserGuid)
 	End Function
 
