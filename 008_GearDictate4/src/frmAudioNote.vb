@@ -146,8 +146,8 @@ Public Class frmAudioNote
     'PLAYBACK FUNCTIONS
     Private Function DisplayCounters() As String
         ' Example: Position 125000 ms and Length 600000 ms show "002:05 / 010:00".
-        Return Format(Int(MM.Position / 1000 / 60), "000:") & Format((MM.Position / 1000) Mod 60, "00") _
-        & " / " & Format(Int(MM.Length / 1000 / 60), "000:") & Format((MM.Length / 1000) Mod 60, "00")
+        Return Format(Int(MM.Position / 1000 / 60), "000:") & Format(Int((MM.Position / 1000) Mod 60), "00") _
+        & " / " & Format(Int(MM.Length / 1000 / 60), "000:") & Format(Int((MM.Length / 1000) Mod 60), "00")
     End Function
 
     Private Sub UpdatePlayback()
