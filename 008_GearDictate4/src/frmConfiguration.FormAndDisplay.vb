@@ -263,10 +263,10 @@ Partial Public Class frmConfiguration
             ' A LinearGradientBrush cannot be built from a zero-size rectangle, so empty clips are
             ' skipped.
             If .Height > 0 And e.ClipRectangle.Width > 0 Then
-                ' The gradient spans the clip rectangle. Refresh in ColorSchemeChanged repaints
-                ' the whole panel, so the gradient covers its full height.
+                ' The gradient spans the whole panel, and only the clip rectangle is filled, so
+                ' a partial repaint matches the rest of the panel.
                 Using bGradientBrush As New Drawing2D.LinearGradientBrush( _
-                                    e.ClipRectangle, _
+                                    PreviewPanel.ClientRectangle, _
                                     pbxUpperColor.BackColor, _
                                     pbxLowerColor.BackColor, _
                                     Drawing2D.LinearGradientMode.Vertical)
