@@ -63,7 +63,7 @@ Public Class frmCreateKey
 		If strFile.Length > 0 Then
 			Try
 				' Make sure extension is .sdf
-				If Not Path.GetExtension(strFile) = ".sdf" Then strFile = String.Concat(strFile, ".sdf")
+				If Not String.Equals(Path.GetExtension(strFile), ".sdf", StringComparison.OrdinalIgnoreCase) Then strFile = String.Concat(strFile, ".sdf")
 
 				' Create text file
 				sw = New StreamWriter(strFile, False)
@@ -105,11 +105,15 @@ Public Class frmCreateKey
 					End If
 					_KeyFile = .StreamInput
 				End With
+
+				Me.DialogResult = Windows.Forms.DialogResult.OK
 			Catch ex As Exception
 				ApplicationTrace.ToLog("CreateKey: " & ex.Message)
+				MessageBox.Show("The key file could not be created.", "Create key", _
+								MessageBoxButtons.OK, MessageBoxIcon.Error)
 			Finally
-				' Runs even when writing or encryption failed, so the fields still become defaults
-				' and the dialog closes with OK; a failure shows only in the log.
+				' Runs even when writing or encryption failed, so the fields still become defaults;
+				' the dialog closes with OK only when the key file was created.
 				Dim uk As SystemConfig.UserKeyData = CConfig.ukData
 				With uk
 					.UserAddress = txtAddress.Text
@@ -120,8 +124,6 @@ Public Class frmCreateKey
 					.UserTelephone = txtPhone.Text
 					.UserZip = txtZip.Text
 				End With
-
-				Me.DialogResult = Windows.Forms.DialogResult.OK
 			End Try
 		End If
 	End Sub
