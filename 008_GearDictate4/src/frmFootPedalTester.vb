@@ -145,8 +145,8 @@ Public Class frmFootPedalTester
 
     Private Sub DeActivateSpeechMike()
         Try
-            ' Teardown runs only when a device was found.
-            If _SMDeviceActive Then
+            ' Teardown runs whenever the control was created.
+            If _spmikeControl IsNot Nothing Then
                 _spmikeControl.Deactivate()
                 _spmikeControl.Deinitialize()
                 _SMDeviceActive = False
