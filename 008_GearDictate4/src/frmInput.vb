@@ -141,7 +141,7 @@ Partial Public Class frmInput
                         Call RecordDemographic(objConfig.DefaultValue)
                     Else
                         lblInput.Text = objConfig.Name
-                        valueInput.MaxLength = objConfig.MaxLength
+                        valueInput.MaxLength = 0
                         ' "-1", "0" and "" all count as no default. Any other default is
                         ' preselected, so the first digit replaces it.
                         If objConfig.DefaultValue = "-1" Or objConfig.DefaultValue = "0" Or objConfig.DefaultValue = "" Then
@@ -150,6 +150,7 @@ Partial Public Class frmInput
                             valueInput.Text = objConfig.DefaultValue
                             valueInput.SelectAll()
                         End If
+                        valueInput.MaxLength = objConfig.MaxLength
                         If objConfig.PromptPath.Length > 0 Then
                             If System.IO.File.Exists(objConfig.PromptPath) Then
                                 'Play the prompt if it exists.
