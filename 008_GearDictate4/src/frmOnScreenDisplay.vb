@@ -31,7 +31,7 @@ Public Class frmOnScreenDisplay
 
     Private Sub frmOnScreenDisplay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Places the form 10 px in from the right and bottom of the primary screen's working area.
-        Me.Location = New Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 10, Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height - 10)
+        Me.Location = New Point(Screen.PrimaryScreen.WorkingArea.Right - Me.Width - 10, Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height - 10)
     End Sub
 
     Private Sub frmOnScreenDisplay_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter, Me.MouseHover
