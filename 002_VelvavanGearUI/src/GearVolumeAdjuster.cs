@@ -208,6 +208,7 @@ namespace Velvavan.Gear.UI
 
             base.OnPaint(e);
             
+            Pen borderPen = new Pen(_barBorderColor);
             for (int i = 0; i < _barCount; i++)
             {
                 // Heights grow linearly. With Height 149 and 10 bars, bar 0 is 15 (14.9 rounded)
@@ -223,8 +224,10 @@ namespace Velvavan.Gear.UI
                     e.Graphics.FillRectangle(onBrush, drawRect);
                 }
 
-                e.Graphics.DrawRectangle(new Pen(_barBorderColor), drawRect);
+                e.Graphics.DrawRectangle(borderPen, drawRect);
             }
+            borderPen.Dispose();
+            onBrush.Dispose();
         }
 
         private void InitializeComponent()

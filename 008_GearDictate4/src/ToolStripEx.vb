@@ -48,10 +48,12 @@ Public Class ToolStripEx
         ' 32.
         If ctl.Height > 0 And ctl.Width > 0 Then
             'Outer packground draw
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(79, 85, 88)), 0, 0, Me.Width, 0)
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(86, 94, 98)), 0, 1, Me.Width, 1)
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(149, 154, 158)), 0, 2, Me.Width, 2)
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(139, 147, 151)), 0, 3, Me.Width, 3)
+            Using pen0 As New Pen(Color.FromArgb(79, 85, 88)), pen1 As New Pen(Color.FromArgb(86, 94, 98)), pen2 As New Pen(Color.FromArgb(149, 154, 158)), pen3 As New Pen(Color.FromArgb(139, 147, 151))
+                e.Graphics.DrawLine(pen0, 0, 0, Me.Width, 0)
+                e.Graphics.DrawLine(pen1, 0, 1, Me.Width, 1)
+                e.Graphics.DrawLine(pen2, 0, 2, Me.Width, 2)
+                e.Graphics.DrawLine(pen3, 0, 3, Me.Width, 3)
+            End Using
             'Draw highlight bar
             Dim rcHighlight1 As New Rectangle(0, 4, Me.Width, 13)
             Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(rcHighlight1, Color.FromArgb(97, 116, 124), Color.FromArgb(50, 68, 79), Drawing2D.LinearGradientMode.Vertical)
@@ -88,10 +90,12 @@ Public Class ToolStripEx
             Dim buttonBorder As Rectangle = New Rectangle(0, 7, 1, 10)
 
             Dim g As Graphics = e.Graphics
-            g.DrawLine(New Pen(Color.FromArgb(79, 85, 88)), 0, 0, e.Item.Width, 0)
-            g.DrawLine(New Pen(Color.FromArgb(86, 94, 98)), 0, 1, e.Item.Width, 1)
-            g.DrawLine(New Pen(Color.FromArgb(149, 154, 158)), 0, 2, e.Item.Width, 2)
-            g.DrawLine(New Pen(Color.FromArgb(139, 147, 151)), 0, 3, e.Item.Width, 3)
+            Using pen0 As New Pen(Color.FromArgb(79, 85, 88)), pen1 As New Pen(Color.FromArgb(86, 94, 98)), pen2 As New Pen(Color.FromArgb(149, 154, 158)), pen3 As New Pen(Color.FromArgb(139, 147, 151))
+                g.DrawLine(pen0, 0, 0, e.Item.Width, 0)
+                g.DrawLine(pen1, 0, 1, e.Item.Width, 1)
+                g.DrawLine(pen2, 0, 2, e.Item.Width, 2)
+                g.DrawLine(pen3, 0, 3, e.Item.Width, 3)
+            End Using
             ' Only an item that is enabled and under the mouse gets a filled background. A pressed
             ' item gets the lighter pair of gradients and a hovered item the darker pair. Every
             ' other item gets only its divider lines, with a solid lower segment.
@@ -113,30 +117,30 @@ Public Class ToolStripEx
                     ' branch below and in the split button renderer, so a change to the rule has
                     ' to be made in all of them.
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Right) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(0)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 7, 0, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 7, 0, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 7, 1, 17)
+                                g.DrawLine(pen, 1, 7, 1, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 17, 0, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 17, 0, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 17, 1, 26)
+                                g.DrawLine(pen, 1, 17, 1, 26)
                             End If
                         End Using
                     End If
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Left) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(e.ToolStrip.Items.Count - 1)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 7, e.Item.Width - 1, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 7, e.Item.Width - 1, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 7, e.Item.Width - 2, 17)
+                                g.DrawLine(pen, e.Item.Width - 2, 7, e.Item.Width - 2, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 17, e.Item.Width - 1, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 17, e.Item.Width - 1, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 17, e.Item.Width - 2, 26)
+                                g.DrawLine(pen, e.Item.Width - 2, 17, e.Item.Width - 2, 26)
                             End If
                         End Using
                     End If
@@ -151,58 +155,62 @@ Public Class ToolStripEx
                     End Using
 
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Right) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(0)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 7, 0, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 7, 0, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 7, 1, 17)
+                                g.DrawLine(pen, 1, 7, 1, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 17, 0, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 17, 0, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 17, 1, 26)
+                                g.DrawLine(pen, 1, 17, 1, 26)
                             End If
                         End Using
                     End If
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Left) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(e.ToolStrip.Items.Count - 1)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 7, e.Item.Width - 1, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 7, e.Item.Width - 1, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 7, e.Item.Width - 2, 17)
+                                g.DrawLine(pen, e.Item.Width - 2, 7, e.Item.Width - 2, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 17, e.Item.Width - 1, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 17, e.Item.Width - 1, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 17, e.Item.Width - 2, 26)
+                                g.DrawLine(pen, e.Item.Width - 2, 17, e.Item.Width - 2, 26)
                             End If
                         End Using
                     End If
                 End If
             Else
                 If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Right) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(0)) Then
-                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical)
-                        g.DrawLine(New Pen(gb), 0, 7, 0, 17)
+                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                        g.DrawLine(pen, 0, 7, 0, 17)
                         If footerStrip = True Then
-                            g.DrawLine(New Pen(gb), 1, 7, 1, 17)
+                            g.DrawLine(pen, 1, 7, 1, 17)
                         End If
                     End Using
-                    g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), 0, 17, 0, 26)
-                    If footerStrip = True Then
-                        g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), 1, 17, 1, 26)
-                    End If
+                    Using pen As New Pen(Color.FromArgb(60, 66, 70))
+                        g.DrawLine(pen, 0, 17, 0, 26)
+                        If footerStrip = True Then
+                            g.DrawLine(pen, 1, 17, 1, 26)
+                        End If
+                    End Using
                 End If
                 If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Left) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(e.ToolStrip.Items.Count - 1)) Then
-                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical)
-                        g.DrawLine(New Pen(gb), e.Item.Width - 1, 7, e.Item.Width - 1, 17)
+                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                        g.DrawLine(pen, e.Item.Width - 1, 7, e.Item.Width - 1, 17)
                         If footerStrip = True Then
-                            g.DrawLine(New Pen(gb), e.Item.Width - 2, 7, e.Item.Width - 2, 17)
+                            g.DrawLine(pen, e.Item.Width - 2, 7, e.Item.Width - 2, 17)
                         End If
                     End Using
-                    g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), e.Item.Width - 1, 17, e.Item.Width - 1, 26)
-                    If footerStrip = True Then
-                        g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), e.Item.Width - 2, 17, e.Item.Width - 2, 26)
-                    End If
+                    Using pen As New Pen(Color.FromArgb(60, 66, 70))
+                        g.DrawLine(pen, e.Item.Width - 1, 17, e.Item.Width - 1, 26)
+                        If footerStrip = True Then
+                            g.DrawLine(pen, e.Item.Width - 2, 17, e.Item.Width - 2, 26)
+                        End If
+                    End Using
                 End If
             End If
             ' The record-mode toggle gets a framed label box at fixed pixel positions. Any DPI
@@ -263,10 +271,12 @@ Public Class ToolStripEx
             Dim footerStrip As Boolean = (e.ToolStrip.Name = "footerStrip")
             Dim buttonBorder As Rectangle = New Rectangle(0, 7, 1, 10)
             Dim g As Graphics = e.Graphics
-            g.DrawLine(New Pen(Color.FromArgb(79, 85, 88)), 0, 0, e.Item.Width, 0)
-            g.DrawLine(New Pen(Color.FromArgb(86, 94, 98)), 0, 1, e.Item.Width, 1)
-            g.DrawLine(New Pen(Color.FromArgb(149, 154, 158)), 0, 2, e.Item.Width, 2)
-            g.DrawLine(New Pen(Color.FromArgb(139, 147, 151)), 0, 3, e.Item.Width, 3)
+            Using pen0 As New Pen(Color.FromArgb(79, 85, 88)), pen1 As New Pen(Color.FromArgb(86, 94, 98)), pen2 As New Pen(Color.FromArgb(149, 154, 158)), pen3 As New Pen(Color.FromArgb(139, 147, 151))
+                g.DrawLine(pen0, 0, 0, e.Item.Width, 0)
+                g.DrawLine(pen1, 0, 1, e.Item.Width, 1)
+                g.DrawLine(pen2, 0, 2, e.Item.Width, 2)
+                g.DrawLine(pen3, 0, 3, e.Item.Width, 3)
+            End Using
 
             ' The renderer calls this method only for split buttons, so the cast holds.
             Dim splitItem As ToolStripSplitButton = DirectCast(e.Item, ToolStripSplitButton)
@@ -285,30 +295,30 @@ Public Class ToolStripEx
                     End Using
 
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Right) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(0)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 7, 0, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 7, 0, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 7, 1, 17)
+                                g.DrawLine(pen, 1, 7, 1, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 17, 0, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 17, 0, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 17, 1, 26)
+                                g.DrawLine(pen, 1, 17, 1, 26)
                             End If
                         End Using
                     End If
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Left) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(e.ToolStrip.Items.Count - 1)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 7, e.Item.Width - 1, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 7, e.Item.Width - 1, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 7, e.Item.Width - 2, 17)
+                                g.DrawLine(pen, e.Item.Width - 2, 7, e.Item.Width - 2, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 17, e.Item.Width - 1, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 17, e.Item.Width - 1, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 17, e.Item.Width - 2, 26)
+                                g.DrawLine(pen, e.Item.Width - 2, 17, e.Item.Width - 2, 26)
                             End If
                         End Using
                     End If
@@ -323,30 +333,30 @@ Public Class ToolStripEx
                     End Using
 
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Right) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(0)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 7, 0, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 7, 0, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 7, 1, 17)
+                                g.DrawLine(pen, 1, 7, 1, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), 0, 17, 0, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, 0, 17, 0, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), 1, 17, 1, 26)
+                                g.DrawLine(pen, 1, 17, 1, 26)
                             End If
                         End Using
                     End If
                     If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Left) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(e.ToolStrip.Items.Count - 1)) Then
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 7, e.Item.Width - 1, 17)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 163, 166), Color.FromArgb(109, 112, 116), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 7, e.Item.Width - 1, 17)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 7, e.Item.Width - 2, 17)
+                                g.DrawLine(pen, e.Item.Width - 2, 7, e.Item.Width - 2, 17)
                             End If
                         End Using
-                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical)
-                            g.DrawLine(New Pen(gb), e.Item.Width - 1, 17, e.Item.Width - 1, 26)
+                        Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(81, 85, 89), Color.FromArgb(106, 108, 110), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                            g.DrawLine(pen, e.Item.Width - 1, 17, e.Item.Width - 1, 26)
                             If footerStrip = True Then
-                                g.DrawLine(New Pen(gb), e.Item.Width - 2, 17, e.Item.Width - 2, 26)
+                                g.DrawLine(pen, e.Item.Width - 2, 17, e.Item.Width - 2, 26)
                             End If
                         End Using
                     End If
@@ -364,28 +374,32 @@ Public Class ToolStripEx
 
             Else
                 If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Right) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(0)) Then
-                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical)
-                        g.DrawLine(New Pen(gb), 0, 7, 0, 17)
+                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                        g.DrawLine(pen, 0, 7, 0, 17)
                         If footerStrip = True Then
-                            g.DrawLine(New Pen(gb), 1, 7, 1, 17)
+                            g.DrawLine(pen, 1, 7, 1, 17)
                         End If
                     End Using
-                    g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), 0, 17, 0, 26)
-                    If footerStrip = True Then
-                        g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), 1, 17, 1, 26)
-                    End If
+                    Using pen As New Pen(Color.FromArgb(60, 66, 70))
+                        g.DrawLine(pen, 0, 17, 0, 26)
+                        If footerStrip = True Then
+                            g.DrawLine(pen, 1, 17, 1, 26)
+                        End If
+                    End Using
                 End If
                 If (footerStrip = True And e.Item.Alignment = ToolStripItemAlignment.Left) Or (footerStrip = False And Not e.Item Is e.ToolStrip.Items.Item(e.ToolStrip.Items.Count - 1)) Then
-                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical)
-                        g.DrawLine(New Pen(gb), e.Item.Width - 1, 7, e.Item.Width - 1, 17)
+                    Using gb As New System.Drawing.Drawing2D.LinearGradientBrush(buttonBorder, Color.FromArgb(161, 165, 167), Color.FromArgb(100, 105, 109), Drawing2D.LinearGradientMode.Vertical), pen As New Pen(gb)
+                        g.DrawLine(pen, e.Item.Width - 1, 7, e.Item.Width - 1, 17)
                         If footerStrip = True Then
-                            g.DrawLine(New Pen(gb), e.Item.Width - 2, 7, e.Item.Width - 2, 17)
+                            g.DrawLine(pen, e.Item.Width - 2, 7, e.Item.Width - 2, 17)
                         End If
                     End Using
-                    g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), e.Item.Width - 1, 17, e.Item.Width - 1, 26)
-                    If footerStrip = True Then
-                        g.DrawLine(New Pen(Color.FromArgb(60, 66, 70)), e.Item.Width - 2, 17, e.Item.Width - 2, 26)
-                    End If
+                    Using pen As New Pen(Color.FromArgb(60, 66, 70))
+                        g.DrawLine(pen, e.Item.Width - 1, 17, e.Item.Width - 1, 26)
+                        If footerStrip = True Then
+                            g.DrawLine(pen, e.Item.Width - 2, 17, e.Item.Width - 2, 26)
+                        End If
+                    End Using
                 End If
             End If
             ' The icon is drawn last in every state, so no fill covers it. At 16x16, offset by 2
