@@ -121,7 +121,7 @@ Public Class frmSpeechMikeTester
 
         Try
 
-            If _SMDeviceActive Then
+            If _spmikeControl IsNot Nothing Then
 
                 Try
 
