@@ -57,8 +57,8 @@ Public Class frmDownload
         End Using
 
         If bInstanceRunning Then
-            Me.Left = My.Computer.Screen.WorkingArea.Width - Me.Width - 10
-            Me.Top = My.Computer.Screen.WorkingArea.Height - Me.Height - 10
+            Me.Left = My.Computer.Screen.WorkingArea.Right - Me.Width - 10
+            Me.Top = My.Computer.Screen.WorkingArea.Bottom - Me.Height - 10
             Me.btnInstall.Visible = False
             Me.btnSaveToFolder.Visible = False
             panelWait.BringToFront()

@@ -63,10 +63,10 @@ Public Class frmAudioNote
         If My.Forms.frmMain.Visible = True Then
             Me.Top = CInt(My.Forms.frmMain.Top + (My.Forms.frmMain.Height / 2) - (Me.Height / 2))
             ' The form is kept inside the working area with a 10 px margin.
-            If (Me.Top + Me.Height) >= My.Computer.Screen.WorkingArea.Height Then Me.Top = My.Computer.Screen.WorkingArea.Height - Me.Height - 10
+            If (Me.Top + Me.Height) >= My.Computer.Screen.WorkingArea.Bottom Then Me.Top = My.Computer.Screen.WorkingArea.Bottom - Me.Height - 10
             If Me.Top < 10 Then Me.Top = 10
             Me.Left = CInt(My.Forms.frmMain.Left + (My.Forms.frmMain.Width / 2) - (Me.Width / 2))
-            If (Me.Left + Me.MaximumSize.Width) >= My.Computer.Screen.WorkingArea.Width Then Me.Left = My.Computer.Screen.WorkingArea.Width - Me.MaximumSize.Width - 10
+            If (Me.Left + Me.MaximumSize.Width) >= My.Computer.Screen.WorkingArea.Right Then Me.Left = My.Computer.Screen.WorkingArea.Right - Me.MaximumSize.Width - 10
             If Me.Left < 10 Then Me.Left = 10
         Else
             Me.Left = CInt(My.Computer.Screen.WorkingArea.Width / 2 - Me.Width / 2)
