@@ -431,6 +431,10 @@ Public Class RecordTests
         MainForm()
         StartTests.NewAppPath()
         SetDemographics()
+        With CCurrent.DemographicSetup.Single(Function(d) d.ID = "ACC")
+            .DefaultValue = "77"                        ' as long as the field: shown, not taken
+            .MaxLength = 2
+        End With
         CData = New DictationData With {.DefSubject = "-1", .DefWorkType = "-1", .DefAccount = "-1"}
         Using input As New frmInput()
             input.Show()
@@ -456,7 +460,8 @@ Public Class RecordTests
                     Assert.False(press("5"c))
                 End Sub)
             Assert.Equal({"Mandatory Demographic", "Invalid Demographic"}, asked)
-            Assert.Equal({"R7", "10"}, {CData.DefSubject, CData.DefWorkType})
+            Assert.Equal({"R7", "10", "-1"}, {CData.DefSubject, CData.DefWorkType, CData.DefAccount})
+            Assert.Equal("77", input.valueInput.SelectedText)
         End Using
     End Sub
 
