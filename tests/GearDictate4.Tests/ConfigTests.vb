@@ -299,11 +299,15 @@ Public Class ConfigTests
         Setup()
         Dim key As String = Path.Combine(AppPath, "site.sdf")
         Using k As New frmCreateKey()
-            k.KeyFile = key
+            k.KeyFile = Path.Combine(AppPath, "gone", "site.sdf")     ' a folder that does not exist
             k.Show()
             For Each box As TextBox In k.gbxCreateKey.Controls.OfType(Of TextBox)()
                 box.Text = "Clinic Street 1"
             Next
+            Dim asked As List(Of String) = Answering(Sub() k.btnOK.PerformClick(), Click("Save"), Click("OK"))
+            Assert.Equal("Create key", asked.Last())
+            Assert.NotEqual(DialogResult.OK, k.DialogResult)
+            k.KeyFile = key
             Answering(Sub() k.btnOK.PerformClick(), Click("Save"))
             Assert.Equal(DialogResult.OK, k.DialogResult)
             Assert.Equal(key, k.KeyFile)
