@@ -335,17 +335,18 @@ Friend Class GearAudioData
     Private Function GetFormatData(ByRef audioReader As BinaryReader) As WaveFormat
         Dim ourFormatData As New WaveFormat
         Try
-            ourFormatData.wFormatTag = Convert.ToInt16(audioReader.ReadUInt16)
-            ourFormatData.nChannels = Convert.ToInt16(audioReader.ReadUInt16)
-            ourFormatData.nSamplesPerSec = Convert.ToInt32(audioReader.ReadUInt32)
-            ourFormatData.nAvgBytesPerSec = Convert.ToInt32(audioReader.ReadUInt32)
-            ourFormatData.nBlockAlign = Convert.ToInt16(audioReader.ReadUInt16)
-            ourFormatData.wBitsPerSample = Convert.ToInt16(audioReader.ReadUInt16)
-            ourFormatData.cbSize = Convert.ToInt16(audioReader.ReadUInt16)
+            ' The fields are read as signed, as WaveFormat holds them, so a tag above 32767 such
+            ' as the extensible format's 0xFFFE reads as a negative number instead of throwing.
+            ourFormatData.wFormatTag = audioReader.ReadInt16
+            ourFormatData.nChannels = audioReader.ReadInt16
+            ourFormatData.nSamplesPerSec = audioReader.ReadInt32
+            ourFormatData.nAvgBytesPerSec = audioReader.ReadInt32
+            ourFormatData.nBlockAlign = audioReader.ReadInt16
+            ourFormatData.wBitsPerSample = audioReader.ReadInt16
+            ourFormatData.cbSize = audioReader.ReadInt16
 
             ' Rewinds the 18 bytes read, so the skip by chunk length in FindChunkData still lands
-            ' on the next chunk. On a failed conversion, the unread fields keep the WaveFormat
-            ' defaults.
+            ' on the next chunk.
             audioReader.BaseStream.Position -= 18
         Catch
             '' intentionally do nothing

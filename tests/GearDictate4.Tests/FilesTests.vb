@@ -281,6 +281,12 @@ Public Class FilesTests
         Assert.Equal("-1", back.DefSubject)
         Assert.Equal(New Integer() {250, 750}, New Integer() {back(0), back(1)})
         Assert.Equal("first", back.NoteText(0))
+
+        ' a format tag above 32767, such as the extensible format's, still lets the data chunk be found
+        Dim wide As Byte() = ConverterTests.WaveBytes(11025, 16, 1, New Byte(22049) {})
+        wide(20) = &HFE : wide(21) = &HFF
+        File.WriteAllBytes(wav, wide)
+        Assert.True(CData.WriteToFile(wav, False))
     End Sub
 
     <Fact>
