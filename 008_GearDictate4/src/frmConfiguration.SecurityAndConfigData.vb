@@ -149,7 +149,7 @@ Partial Public Class frmConfiguration
             txtArchiveDirectory.Text = .szArchive
             nudArchiveDays.Value = .iArchiveDays
             ' With no formats the combo is disabled, and SaveGlobalConfig then leaves RecordFormat
-            ' unchanged.
+            ' unchanged, as it does while no entry is selected.
             If RecordingFormats.Count = 0 Then
                 cmbRecFormat.Enabled = False
             Else
@@ -345,9 +345,8 @@ Partial Public Class frmConfiguration
     Private Sub PopulateTemplateList()
         TemplateList.Clear()
 
-        ' With an empty path the list stays cleared. A path that does not exist makes GetFiles
-        ' throw DirectoryNotFoundException.
-        If txtTemplatePath.Text.Length > 0 Then
+        ' With an empty path, or one whose folder is gone, the list stays cleared.
+        If txtTemplatePath.Text.Length > 0 AndAlso IO.Directory.Exists(txtTemplatePath.Text) Then
             Dim di As New IO.DirectoryInfo(txtTemplatePath.Text)
             For Each file As IO.FileInfo In di.GetFiles
                 ' The extension match ignores case. The full path is the item key and image 0 is
@@ -376,7 +375,7 @@ Partial Public Class frmConfiguration
         With CConfig
             .szArchive = txtArchiveDirectory.Text
             .iArchiveDays = nudArchiveDays.Value
-            If cmbRecFormat.Enabled Then
+            If cmbRecFormat.Enabled AndAlso cmbRecFormat.SelectedItem IsNot Nothing Then
                 ' The warning appears only when a loaded dictation has a format that differs from
                 ' the selected one. The new format is saved either way.
                 If CData IsNot Nothing Then

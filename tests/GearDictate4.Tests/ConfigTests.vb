@@ -256,7 +256,7 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
-    Public Sub ChosenConvertFormatIsSavedAndAMissingOneFallsBackToTheDefault()
+    Public Sub ChosenFormatsAreSavedAndAMissingOneFallsBackToTheDefault()
         Setup()
         CConfig.bConvert = True
         Dim rate As Action(Of Form) = Sub(f)
@@ -275,6 +275,20 @@ Public Class ConfigTests
             Invoke(c, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
         End Using
         Assert.Equal({1S, 11025, 16S, 1S}, New Object() {CConfig.ConvertFormat.wFormatTag, CConfig.ConvertFormat.nSamplesPerSec, CConfig.ConvertFormat.wBitsPerSample, CConfig.ConvertFormat.nChannels})
+
+        ' a device whose recording formats hold neither the stored one nor the default: the default is saved
+        CConfig.RecordFormat = New WaveFormat(8000, 8)
+        RecordingFormats.Add(New RecordingFormat(0, "22050 Hz Mono 8 Bit"))
+        Try
+            Dim opened As frmConfiguration = Nothing
+            Assert.Equal({"Recording Format"}, Answering(Sub() opened = OpenOptions(), Click("OK")))
+            Using opened
+                Invoke(opened, "btnSaveConfig_Click", Nothing, EventArgs.Empty)
+            End Using
+            Assert.True(New WaveFormat().Equals(CConfig.RecordFormat))
+        Finally
+            RecordingFormats.Clear()
+        End Try
     End Sub
 
     <Fact>
@@ -291,6 +305,14 @@ Public Class ConfigTests
             Invoke(c, "TemplateList_AfterLabelEdit", c.TemplateList, New LabelEditEventArgs(memo, "Note"))
             Assert.True(File.Exists(Path.Combine(ann.UserTemplatePath, "Note.wav")))
             Assert.False(File.Exists(Path.Combine(ann.UserTemplatePath, "Memo.wav")))
+        End Using
+
+        ' a template folder that is gone lists nothing, and the rest of the user's settings still load
+        Directory.Delete(ann.UserTemplatePath, True)
+        ann.DisplayWithHours = True
+        Using c As frmConfiguration = OpenOptions()
+            Assert.Empty(c.TemplateList.Items)
+            Assert.True(c.chkDisplayHours.Checked)
         End Using
     End Sub
 
