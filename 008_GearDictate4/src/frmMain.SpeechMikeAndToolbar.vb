@@ -349,6 +349,8 @@ Partial Public Class frmMain
         ' disconnect event can arrive while the box is open. The flag stops a second box from
         ' stacking on the first.
         Static IsInSMDisconnectionMessage As Boolean
+        ' The device is gone, so DeviceInfoFromId may fail; the stop and the message still run.
+        On Error Resume Next
         Console.WriteLine(_spmikeControl.DeviceInfoFromId(lDeviceID).ProductID)
         Dim msg As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."
         ApplicationTrace.ToLog(msg)

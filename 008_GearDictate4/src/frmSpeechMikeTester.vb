@@ -182,6 +182,8 @@ Public Class frmSpeechMikeTester
 
         Static bShowingWarning As Boolean
 
+        ' The device is gone, so DeviceInfoFromId may fail; the message still shows.
+        On Error Resume Next
         Console.WriteLine(_spmikeControl.DeviceInfoFromId(lDeviceID).ProductID)
 
         Dim sValue As String = "The active SpeechMike™ device has been disconnected. Please check connection and try again."

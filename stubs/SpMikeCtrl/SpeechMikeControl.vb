@@ -127,7 +127,7 @@ Namespace SpMikeCtrl
         End Function
 
         Public Function DeviceInfoFromId(ByVal id As Integer) As CSpmDeviceInfo
-            If _device Is Nothing OrElse _device.InstanceID <> id Then Throw New ArgumentException("No SpeechMike has this id.", "id")
+            If Not _connected OrElse _device.InstanceID <> id Then Throw New ArgumentException("No SpeechMike has this id.", "id")
             Return _device
         End Function
 

@@ -75,6 +75,22 @@ Public Class DeviceTests
         Press(spmControlDeviceEvent.SPMCDE_REC_DN, Function() _main.StudioControl1.Mode = StudioControl.enumAudioMode.Record)
         Assert.Equal(spmDisplayState.DS_REC_OVER, mike.DisplayState(1))
         Press(spmControlDeviceEvent.SPMCDE_STOP_DN, Function() mike.DisplayState(1) = spmDisplayState.DS_STOP) ' recording paused
+
+        ' unplugged while recording: the recording stops and the user is told
+        Press(spmControlDeviceEvent.SPMCDE_REC_DN, Function() _main.StudioControl1.Mode = StudioControl.enumAudioMode.Record)
+        Dim told As New List(Of Form)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Modal AndAlso w.Visible AndAlso Not told.Contains(w)).ToList()
+                                       told.Add(f) : f.DialogResult = DialogResult.Cancel
+                                   Next
+                               End Sub
+            t.Start()
+            File.Delete(_spmFile)
+            Assert.True(Pump(Function() told.Count > 0 AndAlso Application.OpenForms.Cast(Of Form)().All(Function(w) Not w.Modal)))
+        End Using
+        Assert.Equal({"NA"}, told.Select(Function(f) f.Text))
+        Assert.NotEqual(StudioControl.enumAudioMode.Record, _main.StudioControl1.Mode)
     End Sub
 
     <Fact>
