@@ -253,7 +253,7 @@ Partial Public Class frmMain
             Dim file As String = CConfig.szFileMapping.Replace("<", "<*")
             If file.EndsWith(".wav") Then
                 ' If the template contains a ".wav" remove it.
-                file = IO.Path.GetFileNameWithoutExtension(file)
+                file = file.Substring(0, file.Length - 4)
             End If
             Dim words As String() = file.Split(New Char() {"<"c, ">"c})
             Dim sb As New StringBuilder
@@ -526,7 +526,7 @@ Partial Public Class frmMain
                 If Not _SMDeviceActive Then
                     ActivateSpeechMike()
                 End If
-                If My.Computer.Info.OSVersion < "6" Then    'XP or lower
+                If CInt(My.Computer.Info.OSVersion.Split("."c)(0)) < 6 Then    'XP or lower
                     StudioControl1.EnableSpeechMikeOutput(False)
                 End If
             End If
@@ -536,7 +536,7 @@ Partial Public Class frmMain
             End If
             frmAudioNote.TopMost = CConfig.bTopMost
             frmAudioNote.ShowDialog()
-            If My.Computer.Info.OSVersion < "6" Then    'XP or lower
+            If CInt(My.Computer.Info.OSVersion.Split("."c)(0)) < 6 Then    'XP or lower
                 StudioControl1.EnableSpeechMikeOutput(True)
                 StudioControl1.WaveformAnalyze()
             End If
