@@ -9,7 +9,7 @@ Public Class ConfigTests
     ''' Runs act while a timer answers each modal window that comes to the top with the next answer (windows
     ''' beyond the answers are cancelled); returns their captions.
     ''' </summary>
-    Private Shared Function Answering(ByVal act As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
+    Friend Shared Function Answering(ByVal act As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
         Dim seen As New List(Of String), before As Form() = Application.OpenForms.Cast(Of Form)().ToArray(), last As Form = Nothing
         Using t As New Timer With {.Interval = 50}
             AddHandler t.Tick, Sub()

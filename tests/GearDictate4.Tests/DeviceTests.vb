@@ -78,19 +78,10 @@ Public Class DeviceTests
 
         ' unplugged while recording: the recording stops and the user is told
         Press(spmControlDeviceEvent.SPMCDE_REC_DN, Function() _main.StudioControl1.Mode = StudioControl.enumAudioMode.Record)
-        Dim told As New List(Of Form)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Modal AndAlso w.Visible AndAlso Not told.Contains(w)).ToList()
-                                       told.Add(f) : f.DialogResult = DialogResult.Cancel
-                                   Next
-                               End Sub
-            t.Start()
-            File.Delete(_spmFile)
-            Assert.True(Pump(Function() told.Count > 0 AndAlso Application.OpenForms.Cast(Of Form)().All(Function(w) Not w.Modal)))
-        End Using
-        Assert.Equal({"NA"}, told.Select(Function(f) f.Text))
-        Assert.NotEqual(StudioControl.enumAudioMode.Record, _main.StudioControl1.Mode)
+        Assert.Equal({"NA"}, ConfigTests.Answering(Sub()
+                                                        File.Delete(_spmFile)
+                                                        Assert.True(Pump(Function() _main.StudioControl1.Mode <> StudioControl.enumAudioMode.Record))
+                                                    End Sub))
     End Sub
 
     <Fact>
